@@ -168,7 +168,7 @@ Public Class FormIhtiyacListesi
             ' increment.
             SQL = "INSERT INTO ihtiyac_listesi(stok_kod, stok_ad, miktar, birim, stok_tip) 
                                   VALUES(?, ?, ?, 'Dakika', 'Operasyon')
-                                  ON CONFLICT(stok_kod) DO UPDATE SET miktar=miktar+?;"
+                                  ON CONFLICT(stok_kod) DO UPDATE SET miktar=ihtiyac_listesi.miktar+?;"
             Komut = New Odbc.OdbcCommand(SQL, PgConnect.vtBaglanti)
             Komut.Parameters.AddWithValue("stok_kod", tezgahKod)
             Komut.Parameters.AddWithValue("stok_ad", tezgahKod)
@@ -178,7 +178,7 @@ Public Class FormIhtiyacListesi
 
             SQL = "INSERT INTO ihtiyac_listesi(stok_kod, stok_ad, miktar, birim, stok_tip) 
                                   VALUES('AdamDakika', 'AdamDakika', ?, 'AdamDakika', 'İşçilik')
-                                  ON CONFLICT(stok_kod) DO UPDATE SET miktar=miktar+?;"
+                                  ON CONFLICT(stok_kod) DO UPDATE SET miktar=ihtiyac_listesi.miktar+?;"
 
             Komut.CommandText = SQL
             ' Without Clear, the four earlier parameters would bind by position to this
@@ -208,7 +208,7 @@ Public Class FormIhtiyacListesi
         Dim SQL As String
         SQL = "INSERT INTO ihtiyac_listesi(stok_kod, stok_ad, miktar, birim, stok_tip) 
                                   VALUES(?, ?, ?, ?, ?)
-                                  ON CONFLICT(stok_kod) DO UPDATE SET miktar=miktar+?;"
+                                  ON CONFLICT(stok_kod) DO UPDATE SET miktar=ihtiyac_listesi.miktar+?;"
 
         Dim Komut As New Odbc.OdbcCommand(SQL, PgConnect.vtBaglanti)
         Komut.Parameters.AddWithValue("stok_kod", gelenStokKod)

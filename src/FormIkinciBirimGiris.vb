@@ -176,7 +176,7 @@ Public Class FormIkinciBirimGiris
         Dim tmpIkinciBirim As String
         ' The designer limits the factor to 0–100000 with 10 decimals. The form reads "second unit
         ' X factor = stock unit", so a factor of 12 means one second unit equals 12 stock units.
-        Dim tmpKatsayi As Decimal = NumericUpDownKatsayi.Value
+        Dim tmpKatsayi As Double = NumericUpDownKatsayi.Value
         Dim tmpSn As Integer
 
         If ComboBoxStokBirim.SelectedItem IsNot Nothing Then

@@ -116,7 +116,7 @@ Module PgConnect
 
         Else
             vtBaglantiVer = "DRIVER={PostgreSQL Unicode(x64)};" &
-                            "Server=192.168.0.30;" &
+                            "Server=" & Form1.vtYolu & ";" &
                             "Port=5432;" &
                             "Database=velralia;" &
                             "Uid=postgres;" &

@@ -1,0 +1,159 @@
+Imports System.Data.Odbc
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program as it runs after its licence check: the default Form1, with its SolidWorks
+''' stand-in and the settings of the sample ini, on one UI thread. The dialogs that the program
+''' opens are answered from here: message box texts are kept in Mesajlar.
+''' </summary>
+Public Module Ekran
+
+    Public ReadOnly Mesajlar As New List(Of String)
+    Private arayuz As Control
+    Private ReadOnly yanitlar As New List(Of Func(Of Form, Boolean))
+    Private ReadOnly gorulen As New HashSet(Of Form)
+    Private baslatildi As Boolean
+
+    Public ReadOnly Property Ana As Form1
+        Get
+            Return My.MyProject.Forms.Form1
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Runs eylem on the UI thread. Each modal form that opens meanwhile is handed to the first
+    ''' answer that takes it (returns True); a message box that none takes gets its first button,
+    ''' any other form is cancelled.
+    ''' </summary>
+    Public Sub Calistir(eylem As Action, ParamArray cevaplar() As Func(Of Form, Boolean))
+        Baslat()
+        Dim hata As Exception = Nothing
+        arayuz.Invoke(Sub()
+                          Mesajlar.Clear()
+                          yanitlar.Clear()
+                          yanitlar.AddRange(cevaplar)
+                          Try
+                              eylem()
+                          Catch ex As Exception
+                              hata = ex
+                          End Try
+                      End Sub)
+        If hata IsNot Nothing Then Throw New Exception(hata.Message, hata)
+    End Sub
+
+    ''' <summary>The text of a message box, or Nothing for another form.</summary>
+    Public Function MesajMetni(f As Form) As String
+        Dim alan = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(alan Is Nothing, Nothing, CStr(alan.GetValue(f)))
+    End Function
+
+    ''' <summary>An answer that presses the message box button with this text (Yes = "Yes" ...).</summary>
+    Public Function Dugme(sonuc As DialogResult) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If MesajMetni(f) Is Nothing Then Return False
+                   f.DialogResult = sonuc
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>An answer for the program's own form of type T.</summary>
+    Public Function FormIcin(Of T As Form)(islem As Action(Of T)) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If Not TypeOf f Is T Then Return False
+                   islem(DirectCast(f, T))
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Runs SQL on the program's own connection; values are parameters.</summary>
+    Public Sub Sql(metin As String, ParamArray degerler() As Object)
+        Calistir(Sub()
+                     Assert.True(vtAc())
+                     Using komut As New OdbcCommand(metin, vtBaglanti)
+                         For Each d In degerler
+                             komut.Parameters.AddWithValue("?", d)
+                         Next
+                         komut.ExecuteNonQuery()
+                     End Using
+                 End Sub)
+    End Sub
+
+    Public Function Deger(metin As String, ParamArray degerler() As Object) As Object
+        Dim sonuc As Object = Nothing
+        Calistir(Sub()
+                     Assert.True(vtAc())
+                     Using komut As New OdbcCommand(metin, vtBaglanti)
+                         For Each d In degerler
+                             komut.Parameters.AddWithValue("?", d)
+                         Next
+                         sonuc = komut.ExecuteScalar()
+                     End Using
+                 End Sub)
+        Return sonuc
+    End Function
+
+    ''' <summary>Empties every table of the database.</summary>
+    Public Sub VeritabaniniBosalt()
+        Sql("TRUNCATE stok_birim, recete_detay, recete, operasyon_detay, operasyon, uretim_tezgah, uretim_bolum, agac_takas, ihtiyac_listesi, yazilan_recete_listesi, stok_kart RESTART IDENTITY CASCADE;")
+    End Sub
+
+    Private Sub Baslat()
+        If baslatildi Then Return
+        baslatildi = True
+        Dim hazir As New ManualResetEventSlim()
+        Dim t As New Thread(Sub()
+                                arayuz = New Control()
+                                arayuz.CreateControl()
+                                Dim saat As New Windows.Forms.Timer With {.Interval = 50}
+                                AddHandler saat.Tick, AddressOf Yokla
+                                saat.Start()
+                                ProgramiAc()
+                                hazir.Set()
+                                Application.Run()
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        hazir.Wait()
+    End Sub
+
+    ''' <summary>
+    ''' What the start does after the licence check: the sample ini copied into the program's folder
+    ''' in ProgramData, then Form1.AyarlariYukle.
+    ''' </summary>
+    Private Sub ProgramiAc()
+        Dim ana = My.MyProject.Forms.Form1
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dradaRiaOrnek.ini"), ana.baslangicKlasor & "\dradaRia.ini", True)
+        GetType(Form1).GetMethod("AyarlariYukle", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ana, Nothing)
+    End Sub
+
+    Private Sub Yokla(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse Not f.Modal OrElse gorulen.Contains(f) Then Continue For
+            gorulen.Add(f)
+            Dim mesaj = MesajMetni(f)
+            If mesaj IsNot Nothing Then Mesajlar.Add(mesaj)
+            ' The answer runs in the dialog's own loop, so the dialogs it opens are answered too.
+            arayuz.BeginInvoke(Sub() Yanitla(f, mesaj))
+        Next
+    End Sub
+
+    Private Sub Yanitla(f As Form, mesaj As String)
+        For Each yanit In yanitlar.ToList()
+            If yanit(f) Then
+                yanitlar.Remove(yanit)
+                Return
+            End If
+        Next
+        If mesaj IsNot Nothing Then
+            Dim dugmeler = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
+            f.DialogResult = dugmeler(0).DialogResult
+        ElseIf f.Visible Then
+            f.DialogResult = DialogResult.Cancel
+        End If
+    End Sub
+
+End Module
