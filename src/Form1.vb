@@ -1487,6 +1487,8 @@ Public Class Form1
         Catch ex As Exception
 
         End Try
+        ' The connection string is built again from the settings just read.
+        vtBaglanti.ConnectionString = vtBaglantiVer()
 
         ' Local ise ve yoksa kopya yapıştır...
         If vtTuru = "Lokal" Then

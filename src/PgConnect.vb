@@ -23,9 +23,10 @@ Imports System.Net.Http
 Module PgConnect
 
     ''' <summary>
-    ''' This connection string is built once, when the module is first used, from Form1.vtTuru and
-    ''' Form1.vtYolu. Those must be set before any member here is touched, and changing them later
-    ''' does not change the connection.
+    ''' This connection string is built when the module is first used, from Form1.vtTuru and
+    ''' Form1.vtYolu, and again by Form1.AyarlariYukle once the settings are read (Mono builds it
+    ''' as soon as a member here is called, before the settings). Changing them later does not change
+    ''' the connection.
     ''' </summary>
     Public vtBaglanti As New OdbcConnection(vtBaglantiVer())
     ''' <summary>
