@@ -19,7 +19,7 @@ Public Module Ekran
 
     Public ReadOnly Property Ana As Form1
         Get
-            Return My.MyProject.Forms.Form1
+            Return Global.dradaRia.My.MyProject.Forms.Form1
         End Get
     End Property
 
@@ -125,7 +125,7 @@ Public Module Ekran
     ''' in ProgramData, then Form1.AyarlariYukle.
     ''' </summary>
     Private Sub ProgramiAc()
-        Dim ana = My.MyProject.Forms.Form1
+        Dim ana = Global.dradaRia.My.MyProject.Forms.Form1
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dradaRiaOrnek.ini"), ana.baslangicKlasor & "\dradaRia.ini", True)
         GetType(Form1).GetMethod("AyarlariYukle", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ana, Nothing)
     End Sub
