@@ -68,6 +68,25 @@ Public Module Ekran
                End Function
     End Function
 
+    ''' <summary>An answer for a folder or file dialog (FolderBrowserDialog, SaveFileDialog): picks yol.</summary>
+    Public Function DosyaSec(yol As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim alan = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+                   If alan Is Nothing Then Return False
+                   Dim pencere = alan.GetValue(f)
+                   If TypeOf pencere Is FolderBrowserDialog Then
+                       DirectCast(pencere, FolderBrowserDialog).SelectedPath = yol
+                       f.DialogResult = DialogResult.OK
+                   Else
+                       ' A file dialog takes the name as its Save/Open button does.
+                       Dim ad = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pencere), ComboBox)
+                       ad.Text = yol
+                       GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pencere, {Nothing, EventArgs.Empty})
+                   End If
+                   Return True
+               End Function
+    End Function
+
     ''' <summary>Runs SQL on the program's own connection; values are parameters.</summary>
     Public Sub Sql(metin As String, ParamArray degerler() As Object)
         Calistir(Sub()
