@@ -10,4 +10,12 @@ Public Class BaslangicTest
                  End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Lisans_Bilgisi_sunucunun_cevabini_MAC_ve_adresle_gosterir()
+        Calistir(Sub() Ana.LisansBilgisiToolStripMenuItem.PerformClick())
+        Dim mesaj = Assert.Single(Mesajlar)
+        Assert.StartsWith("Kalan lisansınız: Lisans yok", mesaj)
+        Assert.EndsWith(vbCr & vbCr & getMacAddress() & vbCr & "127.0.0.1", mesaj)
+    End Sub
+
 End Class

@@ -169,7 +169,7 @@ Public Module Ekran
         Next
         If mesaj IsNot Nothing Then
             Dim dugmeler = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
-            f.DialogResult = dugmeler(0).DialogResult
+            dugmeler(0).PerformClick()
         ElseIf f.Visible Then
             f.DialogResult = DialogResult.Cancel
         End If
