@@ -807,9 +807,8 @@ Public Class Form1
                     Dim kayitHata As Long, kayitUyari As Long
                     Dim swModel As ModelDoc2
 
-                    ' Contains is case-sensitive, so only an upper-case .SLDASM opens as an
-                    ' assembly.
-                    If FormGuncelle.Filename(dosyaYol).Contains(".SLDASM") Then
+                    ' The extension is compared in upper case, so .sldasm opens as an assembly too.
+                    If FormGuncelle.Filename(dosyaYol).ToUpper.Contains(".SLDASM") Then
                         swModel = swApp.OpenDoc6(dosyaYol, 2, 0 + 16, "", Errors, Warnings)
                     Else
                         swModel = swApp.OpenDoc6(dosyaYol, 1, 0 + 16, "", Errors, Warnings)
@@ -1076,7 +1075,6 @@ Public Class Form1
 
         swModel = swApp.ActiveDoc
         Dim swView As ModelView
-        swView = swModel.ActiveView
 
         If swModel Is Nothing Then
             MsgBox("Henüz bir seçim yapılmamış!", MsgBoxStyle.Critical, "Hata!")
@@ -1087,6 +1085,7 @@ Public Class Form1
             MsgBox("Montaj seçilmiş olmalıdır!", MsgBoxStyle.Critical, "Hata!")
             Exit Sub
         End If
+        swView = swModel.ActiveView
 
         Cursor = Cursors.WaitCursor
         ' Tree and graphics updates are off until the end of this method. Nothing in between may
