@@ -221,7 +221,7 @@ Public Class FormYeniIsimVerme
                                 Dim eskiYol As String = swChildComp.GetPathName
                                 ' Example: "C:\p\bracket.SLDPRT" becomes "C:\p\32506-01.SLDPRT".
                                 ' Only the file name changes, never the folder.
-                                Dim yeniYol As String = eskiYol.Replace(FormGuncelle.BaseFilename(eskiYol), yeniIsim)
+                                Dim yeniYol As String = FormGuncelle.FilePath(eskiYol) & "\" & yeniIsim & "." & FormGuncelle.BaseFilenameExtension(eskiYol)
                                 Dim renameError As Integer = modelDoc.Extension.RenameDocument(yeniIsim)
                                 If renameError = swRenameDocumentError_e.swRenameDocumentError_Success Then
                                     ' Properties go to the component's own document; modelDoc here
