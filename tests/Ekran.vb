@@ -16,6 +16,7 @@ Public Module Ekran
     Private ReadOnly yanitlar As New List(Of Func(Of Form, Boolean))
     Private ReadOnly gorulen As New HashSet(Of Form)
     Private baslatildi As Boolean
+    Private yanitHatasi As Exception
 
     Public ReadOnly Property Ana As Form1
         Get
@@ -34,6 +35,7 @@ Public Module Ekran
         arayuz.Invoke(Sub()
                           Mesajlar.Clear()
                           yanitlar.Clear()
+                          yanitHatasi = Nothing
                           yanitlar.AddRange(cevaplar)
                           Try
                               eylem()
@@ -41,6 +43,7 @@ Public Module Ekran
                               hata = ex
                           End Try
                       End Sub)
+        If hata Is Nothing Then hata = yanitHatasi
         If hata IsNot Nothing Then Throw New Exception(hata.Message, hata)
     End Sub
 
@@ -162,10 +165,18 @@ Public Module Ekran
 
     Private Sub Yanitla(f As Form, mesaj As String)
         For Each yanit In yanitlar.ToList()
-            If yanit(f) Then
+            Try
+                If yanit(f) Then
+                    yanitlar.Remove(yanit)
+                    Return
+                End If
+            Catch ex As Exception
+                ' A failed answer closes its form, and the test fails with it.
+                If yanitHatasi Is Nothing Then yanitHatasi = ex
                 yanitlar.Remove(yanit)
+                If f.Visible Then f.DialogResult = DialogResult.Cancel
                 Return
-            End If
+            End Try
         Next
         If mesaj IsNot Nothing Then
             Dim dugmeler = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
