@@ -203,7 +203,7 @@ Public Class SwIslerTest
         SwIle(Nothing, Sub() Ana.ÜrünAğacıGörüntülemeToolStripMenuItem.PerformClick(),
               FormIcin(Of FormUrunAgacGoruntuleme)(Sub(f)
                                                       Sec(f.DataGridView1, "T2-A", True)
-                                                      Dim alt = f.TreeViewAgac.Nodes(0).Nodes(0)
+                                                      Dim alt = f.TreeViewAgac.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith("T2-S "))
                                                       For Each dugum In {alt, alt.Nodes(0)}
                                                           f.TreeViewAgac.SelectedNode = dugum
                                                           f.ResmiAçToolStripMenuItem.PerformClick()
