@@ -185,9 +185,9 @@ Public Class FormAtolyeGiris
         Try
             ekleKmt.ExecuteNonQuery()
         Catch ex As Exception
-            ' A driver message containing "(19)" is treated as the workshop still being referenced
-            ' elsewhere. Any other error is shown as is.
-            If ex.Message.Contains("(19)") Then
+            ' A driver message containing "(19)" (SQLite) or "23503" (PostgreSQL) is treated as the
+            ' workshop still being referenced elsewhere. Any other error is shown as is.
+            If ex.Message.Contains("(19)") Or ex.Message.Contains("23503") Then
                 MsgBox(silinecekAtolyeAdi & " Tezgah bilgilerinde kullanılmış! Silinemez!", vbCritical, "HATA!")
             Else
                 MsgBox(ex.Message, vbCritical, "HATA!")

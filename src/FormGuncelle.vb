@@ -524,7 +524,7 @@ Public Class FormGuncelle
         If vtAc() = False Then MsgBox("VT bağlantısı yok!", vbCritical, "HATA!") : cikisIptal = True : Exit Sub
         Console.WriteLine("Bağlantı var.")
         Dim query As String
-        Dim swKg As String = Str(Val(TBAgirlik.Text) / 1000)
+        Dim swKg As String = Str(Val(TBAgirlik.Text.Replace(",", ".")) / 1000)
         swKg = swKg.Replace(",", ".")
 
         Dim command As New OdbcCommand("", vtBaglanti)
@@ -1118,6 +1118,8 @@ Public Class FormGuncelle
             If FormKM_CM.KayitSecildi = True Then
                 TBHammaddeKod.Text = FormKM_CM.GelenKod
                 TBHammaddeAd.Text = FormKM_CM.GelenAd
+                ' The unit list is a drop-down list, which takes only a text it holds.
+                CBHammaddeBirim.Items.Clear() : CBHammaddeBirim.Items.Add("ADET")
                 CBHammaddeBirim.Text = "ADET"
             End If
         End If
@@ -1375,9 +1377,9 @@ Public Class FormGuncelle
 
     ''' <summary>
     ''' The editing TextBox is reused between cells, so all three filters are removed before one is
-    ''' added; otherwise handlers would pile up. Columns 0 and 3 take digits only, column 2 digits
-    ''' and a comma, column 4 anything. The combo column at index 1 has no TextBox editor and is not
-    ''' handled.
+    ''' added; otherwise handlers would pile up. Columns 0 and 4 take digits only, column 3 digits
+    ''' and a comma, column 5 anything. The combo column at index 1 has no TextBox editor and the
+    ''' hidden tezgah_kod column at index 2 is not edited, so neither is handled.
     ''' </summary>
     Private Sub DataGridOperasyon_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridOperasyon.EditingControlShowing
         Dim ct As TextBox = TryCast(e.Control, TextBox)
@@ -1387,19 +1389,19 @@ Public Class FormGuncelle
             RemoveHandler ct.KeyPress, AddressOf TextBox_girisSerbet
             AddHandler ct.KeyPress, AddressOf TextBox_keyPressSadeceSayi
 
-        ElseIf DataGridOperasyon.CurrentCell.ColumnIndex = 2 Then
+        ElseIf DataGridOperasyon.CurrentCell.ColumnIndex = 3 Then
             RemoveHandler ct.KeyPress, AddressOf TextBox_keyPressSadeceSayi
             RemoveHandler ct.KeyPress, AddressOf TextBox_keyPressOndalik
             RemoveHandler ct.KeyPress, AddressOf TextBox_girisSerbet
             AddHandler ct.KeyPress, AddressOf TextBox_keyPressOndalik
 
-        ElseIf DataGridOperasyon.CurrentCell.ColumnIndex = 3 Then
+        ElseIf DataGridOperasyon.CurrentCell.ColumnIndex = 4 Then
             RemoveHandler ct.KeyPress, AddressOf TextBox_keyPressSadeceSayi
             RemoveHandler ct.KeyPress, AddressOf TextBox_keyPressOndalik
             RemoveHandler ct.KeyPress, AddressOf TextBox_girisSerbet
             AddHandler ct.KeyPress, AddressOf TextBox_keyPressSadeceSayi
 
-        ElseIf DataGridOperasyon.CurrentCell.ColumnIndex = 4 Then
+        ElseIf DataGridOperasyon.CurrentCell.ColumnIndex = 5 Then
             RemoveHandler ct.KeyPress, AddressOf TextBox_keyPressSadeceSayi
             RemoveHandler ct.KeyPress, AddressOf TextBox_keyPressOndalik
             RemoveHandler ct.KeyPress, AddressOf TextBox_girisSerbet

@@ -83,7 +83,7 @@ material=S355",
 
     Private Shared Sub Kartlar(ParamArray kodVeYol() As String)
         VeritabaniniBosalt()
-        For Each kart In kodVeYol
+        For Each kart As String In kodVeYol
             Dim p = kart.Split("|"c)
             Sql("INSERT INTO stok_kart (stok_kod, stok_ad, stok_tip, stok_birim, dosya_yol) VALUES (?, 'x', 'YARIMAMÜL', 'ADET', ?)", p(0), If(p.Length > 1, CObj(p(1)), DBNull.Value))
         Next

@@ -1,0 +1,12 @@
+#!/usr/bin/env bash
+# Builds and runs the tests, each test class in a test host of its own: the program's default
+# forms and its SolidWorks session live once per process, as they do in the program.
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build dradaRia.Tests.vbproj
+sonuc=0
+for sinif in $(grep -ho "^Public Class [A-Za-z]*Test\b" *.vb | awk '{print $3}'); do
+  MONO_IOMAP=all timeout 600 xvfb-run -a dotnet test dradaRia.Tests.vbproj --no-build \
+    --filter "FullyQualifiedName~dradaRia.Tests.$sinif." || sonuc=1
+done
+exit $sonuc
