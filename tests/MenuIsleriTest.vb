@@ -2,6 +2,7 @@ Imports System.Data.Odbc
 Imports System.IO
 Imports System.Reflection
 Imports System.Text.RegularExpressions
+Imports dradaRia.Tests.TdbOrnek
 
 ''' <summary>Jobs 16, 17, 18, 21 and 22 of the main menu, and a job on the Lokal (SQLite) setting.</summary>
 Public Class MenuIsleriTest
@@ -19,13 +20,14 @@ Public Class MenuIsleriTest
 
     <Fact>
     Public Sub Ayarlar_ini_dosyasina_yazilir_ve_geri_okunur()
-        Calis(Sub() Ana.AyarlarToolStripMenuItem.PerformClick(),
-                 Formda(Of FormAyarlar)(
+        Calistir(Sub() Ana.AyarlarToolStripMenuItem.PerformClick(),
+                 FormIcin(Of FormAyarlar)(
                  Sub(f)
                      Assert.Equal("PostgreSQL|" & Ana.vtYolu, f.ComboBoxVtTuru.Text & "|" & f.TextBoxVtYolu.Text)
                      f.TextBoxJpgYolu.Text = "\tmp\dradaria-tdb\jpg"
                      f.TextBoxCizerler.Text = "Ali,Ayşe,Can"
                      f.ButtonKaydet.PerformClick()
+                     f.Close()
                  End Sub))
         Try
             Gorundu("Ayarlar kaydedildi.")
@@ -41,11 +43,50 @@ Public Class MenuIsleriTest
     End Sub
 
     <Fact>
+    Public Sub ResimArama_suzgec_ve_onizleme()
+        OrnekAgac()
+        Dim jpg = Anadan(Function() Ana.jpgYolu).Replace("\", "/") & "/TDB-P111.jpg"
+        Using b As New Bitmap(20, 10)
+            b.Save(jpg, Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim bulunan As New List(Of String)
+        Dim resim As Size
+        Try
+            Calistir(Sub()
+                         Ana.ResimAramaToolStripMenuItem.PerformClick()
+                         Dim f = Global.dradaRia.My.MyProject.Forms.FormArama
+                         For Each kriter In {"", "*Yan", "+kaynak", "TDB-M1"}
+                             f.TextBoxKriter.Text = kriter
+                             bulunan.Add(Kodlar(f.DataGridView1))
+                         Next
+                         ' TDB-M110 has no preview file.
+                         Sec(f.DataGridView1, "stok_kod", "TDB-M110")
+                         f.ÖnizlemeAçToolStripMenuItem.PerformClick()
+                         f.TextBoxKriter.Text = ""
+                         Sec(f.DataGridView1, "stok_kod", "TDB-P111")
+                         f.ÖnizlemeAçToolStripMenuItem.PerformClick()
+                         Dim onizleme = Global.dradaRia.My.MyProject.Forms.FormOnizleme
+                         If onizleme.Visible Then resim = onizleme.PictureBoxOnizleme.Image.Size
+                     End Sub)
+            Gorundu("TDB-M110.jpg önizleme dosyası bulunamadı!")
+        Finally
+            Calistir(Sub()
+                         Global.dradaRia.My.MyProject.Forms.FormOnizleme.Close()
+                         Global.dradaRia.My.MyProject.Forms.FormArama.Close()
+                     End Sub)
+            File.Delete(jpg)
+        End Try
+        Assert.Equal({"TDB-H1,TDB-M100,TDB-M110,TDB-P111,TDB-V10", "TDB-P111", "TDB-M100", "TDB-M100,TDB-M110"}, bulunan)
+        Assert.Equal(New Size(20, 10), resim)
+    End Sub
+
+    <Fact>
     Public Sub Hakkinda_surumu_ve_adi_gosterir()
         Dim metin As String = Nothing
-        Calis(Sub() Ana.HakkındaToolStripMenuItem.PerformClick(),
-                 Formda(Of Hakkinda)(Sub(h)
+        Calistir(Sub() Ana.HakkındaToolStripMenuItem.PerformClick(),
+                 FormIcin(Of Hakkinda)(Sub(h)
                                            metin = h.ApplicationTitle.Text & "|" & h.Version.Text
+                                           h.Close()
                                        End Sub))
         Dim ad = GetType(Form1).Assembly.GetName()
         Assert.Equal(ad.Name & "|Sürüm " & ad.Version.ToString, metin)
@@ -58,14 +99,60 @@ Public Class MenuIsleriTest
         Environment.CurrentDirectory = Klasor & "/yardim"
         Try
             File.Delete("dradaRiaKullanımKlavuzu.pdf")
-            Calis(Sub() Ana.YardımToolStripMenuItem.PerformClick())
+            Calistir(Sub() Ana.YardımToolStripMenuItem.PerformClick())
             Gorundu("yardım dosyası program klasörü içerisinde bulunamdı")
             File.WriteAllText("dradaRiaKullanımKlavuzu.pdf", "%PDF-1.4")
-            Calis(Sub() DosyaAcilmadan(Sub() Ana.YardımToolStripMenuItem.PerformClick()))
+            Calistir(Sub() BelgeAcarak(Sub() Ana.YardımToolStripMenuItem.PerformClick()))
             Assert.Empty(Mesajlar)
         Finally
             Environment.CurrentDirectory = eski
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Cikis_sorar_Hayir_pencereyi_tutar()
+        Dim program As Form1 = Nothing
+        Calistir(Sub()
+                     program = Ana
+                     ' Close asks only when the window exists; Mono disposes a form that has none.
+                     Dim pencere = program.Handle
+                     program.ÇıkışToolStripMenuItem.PerformClick()
+                 End Sub, Dugme(DialogResult.No))
+        Gorundu("dradaRia programı kapatılacaktır?")
+        Assert.False(program.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Lokal_ayarinda_is_programin_SQLite_dosyasinda_calisir()
+        ' The SQLite driver sees the path itself, so the ini names it with '/'.
+        Dim db = Anadan(Function() Ana.baslangicKlasor & "\dradaRia.db").Replace("\", "/")
+        Dim ini = Regex.Replace(File.ReadAllText(OrnekIni), "vtTuru=.*", "vtTuru=Lokal")
+        ' The first run copies the sample from Application.ExecutablePath's folder, which is the test
+        ' host's here (a missing sample ends the process): the copy is made as the harness makes the ini.
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dradaRiaOrnek.db"), db, True)
+        Try
+            AyarlariOku(Regex.Replace(ini, "vtYolu=.*", "vtYolu=" & db))
+            Assert.Contains("Database=" & db & ";", Anadan(Function() vtBaglanti.ConnectionString))
+            Sql("INSERT INTO stok_kart(stok_kod, stok_ad, stok_tip, stok_birim) VALUES(?, ?, ?, ?);", "LOKAL-H1", "Sac", "HAMMADDE", "KG")
+            Calistir(Sub() Ana.StokBirimleriGirişiToolStripMenuItem.PerformClick(),
+                     FormIcin(Of FormIkinciBirimGiris)(
+                     Sub(f)
+                         f.YeniBirimToolStripMenuItem.PerformClick()
+                         f.ComboBoxStokBirim.SelectedItem = "M2"
+                         f.NumericUpDownKatsayi.Value = 2.5D
+                         f.ButtonKaydet.PerformClick()
+                         f.Close()
+                     End Sub))
+            Assert.Empty(Mesajlar)
+            Using baglanti As New OdbcConnection("DRIVER=SQLite3 ODBC Driver;Database=" & db & ";")
+                baglanti.Open()
+                Assert.Equal("LOKAL-H1/KG/M2/2.5", CStr(New OdbcCommand("SELECT stok_kod || '/' || stok_birim || '/' || ikinci_birim || '/' || katsayi FROM stok_birim;", baglanti).ExecuteScalar()))
+            End Using
+        Finally
+            AyarlariOku(File.ReadAllText(OrnekIni))
+            File.Delete(db)
+        End Try
+        Assert.Equal("PostgreSQL", Anadan(Function() Ana.vtTuru))
     End Sub
 
 End Class

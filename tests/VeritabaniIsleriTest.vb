@@ -1,72 +1,49 @@
 Imports System.IO
 Imports System.Reflection
+Imports dradaRia.Tests.TdbOrnek
 
 ''' <summary>Data and grid helpers for the database job tests.</summary>
-Friend Module TdbOrnek
+Friend NotInheritable Class TdbOrnek
 
     Friend Const Klasor As String = "/tmp/dradaria-tdb"
-    Private hata As Exception
 
     ''' <summary>
-    ''' Calistir, with answers made by Formda: a failure inside them closes their form and is
-    ''' thrown here (thrown inside the dialog's loop it would leave the dialog open).
+    ''' A value read on the UI thread: My.Forms keeps one Form1 per thread, so Ana is the program's
+    ''' window only there.
     ''' </summary>
-    Friend Sub Calis(eylem As Action, ParamArray cevaplar() As Func(Of Form, Boolean))
-        hata = Nothing
-        Calistir(eylem, cevaplar)
-        If hata IsNot Nothing Then Throw New Exception(hata.Message & " (mesajlar: " & String.Join(" | ", Mesajlar) & ")", hata)
-    End Sub
-
-    ''' <summary>
-    ''' A value read on the UI thread: My.Forms keeps one Form1 per thread, so Ana is only the
-    ''' program's window there.
-    ''' </summary>
-    Friend Function Anadan(Of T)(deger As Func(Of T)) As T
+    Friend Shared Function Anadan(Of T)(deger As Func(Of T)) As T
         Dim sonuc As T
         Calistir(Sub() sonuc = deger())
         Return sonuc
     End Function
 
-    ''' <summary>FormIcin that closes the form when islem ends.</summary>
-    Friend Function Formda(Of T As Form)(islem As Action(Of T)) As Func(Of Form, Boolean)
-        Return FormIcin(Of T)(Sub(f)
-                                  Try
-                                      islem(f)
-                                  Catch ex As Exception
-                                      If hata Is Nothing Then hata = ex
-                                  Finally
-                                      f.Close()
-                                  End Try
-                              End Sub)
-    End Function
-
     ''' <summary>
-    ''' Runs a job whose last step opens the file it wrote with Process.Start, which Mono 6.8 refuses
-    ''' here (Win32Exception "Access denied") before xdg-open is tried; the file is written all the same.
+    ''' Mono 6.8 here does not hand a document on to xdg-open: a job's last step, Process.Start(file),
+    ''' throws Win32Exception after the file is written (README).
     ''' </summary>
-    Friend Sub DosyaAcilmadan(isi As Action)
+    Friend Shared Sub BelgeAcarak(tikla As Action)
         Try
-            isi()
+            tikla()
         Catch ex As ComponentModel.Win32Exception
         End Try
     End Sub
 
-    Friend Sub Kart(kod As String, ad As String, tip As String, birim As String, Optional anahtar As String = "")
+    Friend Shared Sub Kart(kod As String, ad As String, tip As String, birim As String, Optional anahtar As String = "")
         Sql("INSERT INTO stok_kart(stok_kod, stok_ad, stok_tip, stok_birim, dosya_yol, anahtar_kelime) VALUES(?, ?, ?, ?, ?, ?);",
             kod, ad, tip, birim, "\tmp\dradaria-tdb\" & kod & ".SLDPRT", anahtar)
     End Sub
 
-    Friend Sub Satir(recete As String, stok As String, birim As String, miktar As Double)
+    Friend Shared Sub Satir(recete As String, stok As String, birim As String, miktar As Double)
         Sql("INSERT INTO recete(recete_kod) VALUES(?) ON CONFLICT DO NOTHING;", recete)
         Sql("INSERT INTO recete_detay(recete_kod, stok_kod, recete_birim, recete_miktar) VALUES(?, ?, ?, ?);", recete, stok, birim, miktar)
     End Sub
 
-    Friend Sub Tezgah(bolum As String, tezgah As String)
+    Friend Shared Sub Tezgah(bolum As String, tezgah As String)
         Sql("INSERT INTO uretim_bolum(bolum_ad) VALUES(?) ON CONFLICT DO NOTHING;", bolum)
         Sql("INSERT INTO uretim_tezgah(bolum_ad, tezgah_ad) VALUES(?, ?);", bolum, tezgah)
     End Sub
 
-    Friend Sub Operasyon(stok As String, tezgah As String, dakika As Double, adam As Integer)
+    Friend Shared Sub Operasyon(stok As String, tezgah As String, dakika As Double, adam As Integer)
         Sql("INSERT INTO operasyon(stok_kod, aciklama) VALUES(?, ?) ON CONFLICT DO NOTHING;", stok, stok & " işlemleri")
         Sql("INSERT INTO operasyon_detay(master_sira_no, tezgah_kod, sure_dk, adam_adet, aciklama, operasyon_sira_no) SELECT sira_no, ?, ?, ?, 'kesim', 1 FROM operasyon WHERE stok_kod = ?;",
             tezgah, dakika, adam, stok)
@@ -77,7 +54,7 @@ Friend Module TdbOrnek
     ''' raw material TDB-H1, kept in KG (1 M2 = 8 KG). Operations: TDB-M100 10 min on Kaynak-1 with
     ''' 2 men, TDB-P111 1.5 min on Lazer-1 with 1 man.
     ''' </summary>
-    Friend Sub OrnekAgac()
+    Friend Shared Sub OrnekAgac()
         VeritabaniniBosalt()
         Kart("TDB-M100", "Ana Montaj", "YARIMAMÜL", "ADET", "govde kaynakli")
         Kart("TDB-M110", "Ara Montaj", "YARIMAMÜL", "ADET")
@@ -98,27 +75,28 @@ Friend Module TdbOrnek
     End Sub
 
     ''' <summary>Selects the row whose kolon holds deger, as a click on it does.</summary>
-    Friend Sub Sec(grid As DataGridView, kolon As String, deger As String)
+    Friend Shared Sub Sec(grid As DataGridView, kolon As String, deger As String)
         Dim r = grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(kolon).Value) = deger)
         grid.CurrentCell = r.Cells(0)
         r.Selected = True
     End Sub
 
     ''' <summary>The values of a column, comma separated, in grid order.</summary>
-    Friend Function Kodlar(grid As DataGridView, Optional kolon As String = "stok_kod") As String
+    Friend Shared Function Kodlar(grid As DataGridView, Optional kolon As String = "stok_kod") As String
         Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(kolon).Value)))
     End Function
 
-    Friend Function Tablo(sorgu As String) As String
+    ''' <summary>The values of a one-column query, sorted and comma separated.</summary>
+    Friend Shared Function Tablo(sorgu As String) As String
         Return CStr(Deger("SELECT string_agg(s, ',' ORDER BY s) FROM (" & sorgu & ") t(s);"))
     End Function
 
     ''' <summary>Asserts that a message box of the last run showed metin.</summary>
-    Friend Sub Gorundu(metin As String)
+    Friend Shared Sub Gorundu(metin As String)
         Assert.True(Mesajlar.Any(Function(m) m.Contains(metin)), metin & " yok: " & String.Join(" | ", Mesajlar))
     End Sub
 
-End Module
+End Class
 
 ''' <summary>Jobs 2 to 7: the product tree, the requirement list and the record forms on PostgreSQL.</summary>
 Public Class VeritabaniIsleriTest
@@ -146,8 +124,8 @@ Public Class VeritabaniIsleriTest
         Dim csv = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "/TDB-M100.csv"
         Dim satirlar = {"TDB-M100;TDB-M110;ADET;2", "TDB-M100;TDB-V10;ADET;4", "TDB-M110;TDB-P111;ADET;3", "TDB-M110;TDB-V10;ADET;1", "TDB-P111;TDB-H1;M2;" & 0.5F}
         Try
-            Calis(Sub() Ana.ÜrünAğacıGörüntülemeToolStripMenuItem.PerformClick(),
-                     Formda(Of FormUrunAgacGoruntuleme)(
+            Calistir(Sub() Ana.ÜrünAğacıGörüntülemeToolStripMenuItem.PerformClick(),
+                     FormIcin(Of FormUrunAgacGoruntuleme)(
                      Sub(f)
                          Assert.Equal("TDB-M100,TDB-M110,TDB-P111", Kodlar(f.DataGridView1))
                          f.TextBoxKriter.Text = "*Yan"
@@ -179,15 +157,17 @@ Public Class VeritabaniIsleriTest
                          Assert.Equal(New Size(40, 30), resim)
 
                          ' CSV Aktar is hidden in the designer; Mono's PerformClick still runs it.
-                         DosyaAcilmadan(Sub() f.CSVAktarToolStripMenuItem.PerformClick())
+                         BelgeAcarak(Sub() f.CSVAktarToolStripMenuItem.PerformClick())
                          Assert.Equal(satirlar, File.ReadAllLines(csv).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray())
-                         DosyaAcilmadan(Sub() f.CSVAktarSAPToolStripMenuItem.PerformClick())
+                         BelgeAcarak(Sub() f.CSVAktarSAPToolStripMenuItem.PerformClick())
+                         f.Close()
                      End Sub),
-                     Formda(Of FormOperasyonGor)(
+                     FormIcin(Of FormOperasyonGor)(
                      Sub(o)
                          Assert.Equal("TDB-P111 işlemleri", o.TextBoxAciklama.Text)
                          Assert.Equal("Lazer-1", Kodlar(o.DataGridViewOperasyon, "tezgah_kod"))
                          Assert.Equal(CDec(1.5), CDec(o.DataGridViewOperasyon.Rows(0).Cells("sure_dk").Value))
+                         o.Close()
                      End Sub))
             Assert.Empty(Mesajlar)
             Assert.Equal({"Reçete Kodu; Alt Stok Kodu; Reçetedeki Birim; Reçetedeki Miktar"}.Concat(satirlar).ToArray(), File.ReadAllLines(csv))
@@ -204,8 +184,8 @@ Public Class VeritabaniIsleriTest
         File.Delete(csv)
         Dim liste As String = Nothing
         Dim suzulen As New List(Of String)
-        Calis(Sub() Ana.İhtiyaçListesiToolStripMenuItem.PerformClick(),
-                 Formda(Of FormIhtiyacListesi)(
+        Calistir(Sub() Ana.İhtiyaçListesiToolStripMenuItem.PerformClick(),
+                 FormIcin(Of FormIhtiyacListesi)(
                  Sub(f)
                      Sec(f.DataGridView1, "stok_kod", "TDB-M100")
                      f.NumericUpDown1.Value = 2
@@ -217,7 +197,8 @@ Public Class VeritabaniIsleriTest
                          m.PerformClick()
                          suzulen.Add(Kodlar(f.DataGridViewListe))
                      Next
-                     DosyaAcilmadan(Sub() f.CSVKaydetToolStripMenuItem.PerformClick())
+                     BelgeAcarak(Sub() f.CSVKaydetToolStripMenuItem.PerformClick())
+                     f.Close()
                  End Sub), Dugme(DialogResult.Yes), DosyaSec(csv))
         Assert.Contains("TDB-M100 Stok kodundan 2 adet", Mesajlar(0))
         ' 2 x (2 x 3) Yan Sac x 0.5 M2 x 8 KG; Vida 2 x 4 + 4 x 1; Lazer 12 x 1.5 min; men 2 x 10 x 2 + 18.
@@ -234,8 +215,8 @@ Public Class VeritabaniIsleriTest
     Public Sub StokKarti_yeni_duzenle_sil_kullanilan_kart_silinmez()
         OrnekAgac()
         Kart("TDB-S9", "Eski Kart", "HAZIRMALZEME", "ADET")
-        Calis(Sub() Ana.StokKartıOluşturmaToolStripMenuItem.PerformClick(),
-                 Formda(Of FormStokKartOlusturma)(
+        Calistir(Sub() Ana.StokKartıOluşturmaToolStripMenuItem.PerformClick(),
+                 FormIcin(Of FormStokKartOlusturma)(
                  Sub(f)
                      For i = 1 To 2   ' the second time the code exists
                          f.YeniKayıtToolStripMenuItem.PerformClick()
@@ -262,6 +243,7 @@ Public Class VeritabaniIsleriTest
                      f.KaydıSilToolStripMenuItem.PerformClick()
                      Sec(f.DataGridViewStok, "stok_kod", "TDB-S9")
                      f.KaydıSilToolStripMenuItem.PerformClick()
+                     f.Close()
                  End Sub))
         Gorundu("Aynı Stok Kodu önceden oluşturulmuş")
         Gorundu("TDB-V10 ürün ağaçlarında kullanılmış! Silinemez!")
@@ -273,8 +255,8 @@ Public Class VeritabaniIsleriTest
     Public Sub IkinciBirim_ekle_ayni_birim_duzenle_sil_ve_suzgec()
         OrnekAgac()
         Dim katsayi As String = Nothing
-        Calis(Sub() Ana.StokBirimleriGirişiToolStripMenuItem.PerformClick(),
-                 Formda(Of FormIkinciBirimGiris)(
+        Calistir(Sub() Ana.StokBirimleriGirişiToolStripMenuItem.PerformClick(),
+                 FormIcin(Of FormIkinciBirimGiris)(
                  Sub(f)
                      f.TextBoxKriter.Text = "TDB-V"
                      Assert.Equal("TDB-V10", Kodlar(f.DataGridViewStok))
@@ -294,6 +276,7 @@ Public Class VeritabaniIsleriTest
                      Sec(f.DataGridViewBirim, "ikinci_birim", "M")
                      f.BirimiSilToolStripMenuItem.PerformClick()
                      katsayi = Kodlar(f.DataGridViewBirim, "ikinci_birim") & "=" & CDbl(f.DataGridViewBirim.Rows(0).Cells("katsayi").Value)
+                     f.Close()
                  End Sub))
         Gorundu("Aynı ikinci birim kaydı önceden oluşturulmuş")
         Assert.Equal("KG=" & 0.125, katsayi)
@@ -303,8 +286,8 @@ Public Class VeritabaniIsleriTest
     <Fact>
     Public Sub Tezgah_ekle_ayni_tezgah_kullanilani_yeniden_adlandir_ve_silinmez()
         OrnekAgac()
-        Calis(Sub() Ana.OperasyonGirişToolStripMenuItem.PerformClick(),
-                 Formda(Of FormTezgahGiris)(
+        Calistir(Sub() Ana.OperasyonGirişToolStripMenuItem.PerformClick(),
+                 FormIcin(Of FormTezgahGiris)(
                  Sub(f)
                      For i = 1 To 2   ' the second time the machine exists
                          f.YeniKayıtToolStripMenuItem.PerformClick()
@@ -321,6 +304,7 @@ Public Class VeritabaniIsleriTest
                      f.KayıtSilToolStripMenuItem.PerformClick()
                      Sec(f.DataGridViewTezgah, "tezgah_ad", "TDB-T1")
                      f.KayıtSilToolStripMenuItem.PerformClick()
+                     f.Close()
                  End Sub))
         Gorundu("Bu tezgah önceden girilmiş!")
         Gorundu("Bu tezgah operasyonlarda kullanılmış! Silinemez!")
@@ -332,8 +316,8 @@ Public Class VeritabaniIsleriTest
     Public Sub Atolye_ekle_ayni_ad_kullanilani_yeniden_adlandir_ve_silinmez()
         OrnekAgac()
         Sql("INSERT INTO uretim_bolum(bolum_ad) VALUES('Boyahane');")
-        Calis(Sub() Ana.AtölyeGirişToolStripMenuItem.PerformClick(),
-                 Formda(Of FormAtolyeGiris)(
+        Calistir(Sub() Ana.AtölyeGirişToolStripMenuItem.PerformClick(),
+                 FormIcin(Of FormAtolyeGiris)(
                  Sub(f)
                      For i = 1 To 2   ' the second time the name exists
                          f.YeniKayıtToolStripMenuItem.PerformClick()
@@ -349,6 +333,7 @@ Public Class VeritabaniIsleriTest
                      f.KaydıSilToolStripMenuItem.PerformClick()
                      Sec(f.DataGridViewAtolye, "bolum_ad", "Boyahane")
                      f.KaydıSilToolStripMenuItem.PerformClick()
+                     f.Close()
                  End Sub))
         Gorundu("Aynı Atölye önceden oluşturulmuş")
         Gorundu("Kaynak Atölyesi Tezgah bilgilerinde kullanılmış! Silinemez!")
