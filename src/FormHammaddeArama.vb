@@ -28,19 +28,30 @@ Public Class FormHammaddeArama
         DataSet1.Clear()
         TextBoxKriter.Text = ""
         Me.ActiveControl = TextBoxKriter
-        Me.Text = "Stok Arama - " & FormGuncelle.AramaKriter
+        Me.Text = Baslik()
 
         If Not vtAc() Then
             MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
             Exit Sub
         End If
 
-        Dim komut As New OdbcCommand("SELECT stok_kod, stok_ad, dosya_yol, anahtar_kelime FROM stok_kart WHERE stok_tip = ? ORDER BY stok_kod;", vtBaglanti)
-        komut.Parameters.AddWithValue("stok_tip", FormGuncelle.AramaKriter)
-        Dim adaptor As New OdbcDataAdapter(komut)
+        Dim adaptor As New OdbcDataAdapter(ListeKomutu())
         adaptor.Fill(DataSet1, "StokArama")
         filtreUygula()
     End Sub
+
+    Protected Overridable Function Baslik() As String
+        Return "Stok Arama - " & FormGuncelle.AramaKriter
+    End Function
+
+    ''' <summary>
+    ''' The cards listed, with the four columns KolonlariAyarla sets up.
+    ''' </summary>
+    Protected Overridable Function ListeKomutu() As OdbcCommand
+        Dim komut As New OdbcCommand("SELECT stok_kod, stok_ad, dosya_yol, anahtar_kelime FROM stok_kart WHERE stok_tip = ? ORDER BY stok_kod;", vtBaglanti)
+        komut.Parameters.AddWithValue("stok_tip", FormGuncelle.AramaKriter)
+        Return komut
+    End Function
 
     Private Sub TextBoxKriter_TextChanged(sender As Object, e As EventArgs) Handles TextBoxKriter.TextChanged
         filtreUygula()
