@@ -90,6 +90,24 @@ Public Module Ekran
                End Function
     End Function
 
+    ''' <summary>Closes every document open in SolidWorks, so the next test starts with none. On the UI thread.</summary>
+    Public Sub BelgeleriKapat()
+        Do While Ana.swApp.ActiveDoc IsNot Nothing
+            Ana.swApp.CloseDoc(Ana.swApp.ActiveDoc.GetPathName())
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Mono 6.8 here does not hand a document on to xdg-open: a job's last step, Process.Start(file),
+    ''' throws Win32Exception ("Access denied") after the file is written (README). Only that is let pass.
+    ''' </summary>
+    Public Sub BelgeAcarak(tikla As Action)
+        Try
+            tikla()
+        Catch ex As ComponentModel.Win32Exception
+        End Try
+    End Sub
+
     ''' <summary>Runs SQL on the program's own connection; values are parameters.</summary>
     Public Sub Sql(metin As String, ParamArray degerler() As Object)
         Calistir(Sub()

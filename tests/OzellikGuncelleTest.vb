@@ -105,11 +105,7 @@ mass=7.25
                          End Try
                      End Sub, cevaplar.Concat(digerleri).ToArray())
         Finally
-            Calistir(Sub()
-                         Do While Ana.swApp.ActiveDoc IsNot Nothing
-                             Ana.swApp.CloseDoc(Ana.swApp.ActiveDoc.GetPathName())
-                         Loop
-                     End Sub)
+            Calistir(AddressOf BelgeleriKapat)
         End Try
         If hata IsNot Nothing Then Throw New Exception(hata.Message, hata)
         Assert.True(islemler.Length = acilan, "FormGuncelle açılmadı: " & String.Join(" | ", gorulen))

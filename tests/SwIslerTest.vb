@@ -56,9 +56,7 @@ Public Class SwIslerTest
                          If yol IsNot Nothing Then Assert.NotNull(Ana.swApp.OpenDoc6(yol, If(yol.EndsWith("ASM"), 2, 1), 1, "", hata, uyari))
                          eylem()
                      Finally
-                         While Ana.swApp.ActiveDoc IsNot Nothing
-                             Ana.swApp.CloseDoc(Ana.swApp.ActiveDoc.GetPathName)
-                         End While
+                         BelgeleriKapat()
                      End Try
                  End Sub, cevaplar)
     End Sub

@@ -46,9 +46,7 @@ material=S355",
 
     ''' <summary>Closes every open document, then opens yol (if given) as the active one.</summary>
     Private Shared Sub Ac(Optional yol As String = Nothing)
-        Do While Ana.swApp.ActiveDoc IsNot Nothing
-            Ana.swApp.CloseDoc(CType(Ana.swApp.ActiveDoc, ModelDoc2).GetPathName())
-        Loop
+        BelgeleriKapat()
         If yol IsNot Nothing Then Assert.NotNull(Ana.swApp.OpenDoc6(yol, 2, 0, "", 0, 0))
     End Sub
 
@@ -62,18 +60,16 @@ material=S355",
     End Function
 
     ''' <summary>
-    ''' Opens yol, runs tikla and returns the lines of the text file it writes to %TEMP%. Mono 6.8 on this machine
-    ''' does not hand a document on to xdg-open: the job's closing Process.Start(file) throws Win32Exception
-    ''' ("Access denied") after the file is written, which leaves Form1's Table1 filled: it is emptied here.
+    ''' Opens yol, runs tikla and returns the lines of the text file it writes to %TEMP%. The job's closing
+    ''' Process.Start(file), which Mono refuses here (BelgeAcarak), leaves Form1's Table1 filled: it is emptied here.
     ''' </summary>
     Private Shared Function TempListesi(dosya As String, yol As String, tikla As Action) As String()
         Dim tam = IO.Path.Combine(IO.Path.GetTempPath(), dosya)
         IO.File.Delete(tam)
-        Dim hata = Record.Exception(Sub() Calistir(Sub()
-                                                       Ac(yol)
-                                                       tikla()
-                                                   End Sub))
-        If hata IsNot Nothing Then Assert.IsType(Of ComponentModel.Win32Exception)(hata.InnerException)
+        Calistir(Sub()
+                     Ac(yol)
+                     BelgeAcarak(tikla)
+                 End Sub)
         Calistir(Sub()
                      Ac()
                      CType(GetType(Form1).GetField("Table1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Ana), DataTable).Clear()

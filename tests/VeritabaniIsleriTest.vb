@@ -17,17 +17,6 @@ Friend NotInheritable Class TdbOrnek
         Return sonuc
     End Function
 
-    ''' <summary>
-    ''' Mono 6.8 here does not hand a document on to xdg-open: a job's last step, Process.Start(file),
-    ''' throws Win32Exception after the file is written (README).
-    ''' </summary>
-    Friend Shared Sub BelgeAcarak(tikla As Action)
-        Try
-            tikla()
-        Catch ex As ComponentModel.Win32Exception
-        End Try
-    End Sub
-
     Friend Shared Sub Kart(kod As String, ad As String, tip As String, birim As String, Optional anahtar As String = "")
         Sql("INSERT INTO stok_kart(stok_kod, stok_ad, stok_tip, stok_birim, dosya_yol, anahtar_kelime) VALUES(?, ?, ?, ?, ?, ?);",
             kod, ad, tip, birim, "\tmp\dradaria-tdb\" & kod & ".SLDPRT", anahtar)
