@@ -110,17 +110,10 @@ Public Module Ekran
 
     ''' <summary>Runs SQL on the program's own connection; values are parameters.</summary>
     Public Sub Sql(metin As String, ParamArray degerler() As Object)
-        Calistir(Sub()
-                     Assert.True(vtAc())
-                     Using komut As New OdbcCommand(metin, vtBaglanti)
-                         For Each d In degerler
-                             komut.Parameters.AddWithValue("?", d)
-                         Next
-                         komut.ExecuteNonQuery()
-                     End Using
-                 End Sub)
+        Deger(metin, degerler)
     End Sub
 
+    ''' <summary>The same, returning the first value the statement gives (Nothing for none).</summary>
     Public Function Deger(metin As String, ParamArray degerler() As Object) As Object
         Dim sonuc As Object = Nothing
         Calistir(Sub()
