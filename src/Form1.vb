@@ -1772,7 +1772,7 @@ Public Class Form1
 
                             ' Unlike the assembly export, there is a space before MM and no
                             ' quantity: K12_2 MM_S235.dxf.
-                            dwgAdres = dxfYolu & "\" & System.IO.Path.GetFileNameWithoutExtension(sFile) & "_" & kalinlikMM & " MM_" & hammaddeOz & ".dxf"
+                            dwgAdres = dxfYolu & "\" & FormGuncelle.BaseFilename(swModel.GetPathName) & "_" & kalinlikMM & " MM_" & hammaddeOz & ".dxf"
 
                             ' Late bound because ExportToDWG2 belongs to PartDoc, not ModelDoc2.
                             If CType(swModel, Object).ExportToDWG2(dwgAdres, swModel.GetPathName, swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, 13, Nothing) = True Then

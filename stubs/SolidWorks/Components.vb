@@ -64,7 +64,7 @@ Namespace SolidWorks.Interop.sldworks
         End Function
 
         Public Function GetPathName() As String Implements Component2.GetPathName
-            Return If(RootOf Is Nothing, Path, RootOf.Path)
+            Return If(RootOf Is Nothing, Path, RootOf.Path).Replace("/"c, "\"c)
         End Function
 
         Public Function GetSelectByIDString() As String Implements Component2.GetSelectByIDString

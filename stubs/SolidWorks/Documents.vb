@@ -239,8 +239,9 @@ Namespace SolidWorks.Interop.sldworks
                 2 * (dx * dy + dy * dz + dx * dz), Session.Num(Model.Value("mass")), 0, 0, 0, 0, 0, 0, 0}
         End Function
 
+        ''' <summary>A Windows path, as SolidWorks gives it (Mono lists a folder's files joined with "/").</summary>
         Public Function GetPathName() As String Implements ModelDoc2.GetPathName
-            Return Path
+            Return Path.Replace("/"c, "\"c)
         End Function
 
         ''' <summary>True after any unsaved change here, or in a document this assembly's components use.</summary>
