@@ -27,12 +27,13 @@ Public Module Ekran
     ''' <summary>
     ''' Runs eylem on the UI thread. Each modal form that opens meanwhile is handed to the first
     ''' answer that takes it (returns True); a message box that none takes gets its first button,
-    ''' any other form is cancelled.
+    ''' any other form is cancelled. A run still going after two minutes fails with the forms left
+    ''' open, which are then cancelled so that the next test can run.
     ''' </summary>
     Public Sub Calistir(eylem As Action, ParamArray cevaplar() As Func(Of Form, Boolean))
         Baslat()
         Dim hata As Exception = Nothing
-        arayuz.Invoke(Sub()
+        Dim calisma = arayuz.BeginInvoke(Sub()
                           Mesajlar.Clear()
                           yanitlar.Clear()
                           yanitHatasi = Nothing
@@ -43,6 +44,13 @@ Public Module Ekran
                               hata = ex
                           End Try
                       End Sub)
+        If Not calisma.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then
+            Dim acik = Application.OpenForms.Cast(Of Form).ToList()
+            Dim liste = String.Join(" | ", acik.Select(Function(f) f.GetType().Name & " '" & If(MesajMetni(f), f.Text) & "' modal=" & f.Modal))
+            arayuz.BeginInvoke(Sub() acik.AsEnumerable().Reverse().Where(Function(f) f.Visible AndAlso f.Modal).ToList().ForEach(Sub(f) f.DialogResult = DialogResult.Cancel))
+            calisma.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30))
+            Throw New TimeoutException("Cevapsız kalan pencereler: " & liste)
+        End If
         If hata Is Nothing Then hata = yanitHatasi
         If hata IsNot Nothing Then Throw New Exception(hata.Message, hata)
     End Sub

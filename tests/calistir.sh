@@ -7,6 +7,6 @@ dotnet build dradaRia.Tests.vbproj
 sonuc=0
 for sinif in $(grep -ho "^Public Class [A-Za-z]*Test\b" *.vb | awk '{print $3}'); do
   MONO_IOMAP=all timeout 600 xvfb-run -a dotnet test dradaRia.Tests.vbproj --no-build \
-    --filter "FullyQualifiedName~dradaRia.Tests.$sinif." || sonuc=1
+    --filter "FullyQualifiedName~dradaRia.Tests.$sinif." --logger "console;verbosity=normal" || sonuc=1
 done
 exit $sonuc
