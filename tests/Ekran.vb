@@ -16,6 +16,7 @@ Public Module Ekran
     Private ReadOnly yanitlar As New List(Of Func(Of Form, Boolean))
     Private ReadOnly gorulen As New HashSet(Of Form)
     Private baslatildi As Boolean
+    Private ReadOnly yuklendi As FieldInfo = GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance)
     Private yanitHatasi As Exception
 
     Public ReadOnly Property Ana As Form1
@@ -173,7 +174,8 @@ Public Module Ekran
 
     Private Sub Yokla(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse Not f.Modal OrElse gorulen.Contains(f) Then Continue For
+            ' A form whose Load still runs is left for a later tick: the program's Load pumps messages.
+            If Not f.Visible OrElse Not f.Modal OrElse Not CBool(yuklendi.GetValue(f)) OrElse gorulen.Contains(f) Then Continue For
             gorulen.Add(f)
             Dim mesaj = MesajMetni(f)
             If mesaj IsNot Nothing Then Mesajlar.Add(mesaj)
