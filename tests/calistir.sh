@@ -5,8 +5,11 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build dradaRia.Tests.vbproj
 sonuc=0
+gunluk=$(mktemp)
 for sinif in $(grep -ho "^Public Class [A-Za-z]*Test\b" *.vb | awk '{print $3}'); do
   MONO_IOMAP=all timeout 600 xvfb-run -a dotnet test dradaRia.Tests.vbproj --no-build \
-    --filter "FullyQualifiedName~dradaRia.Tests.$sinif." --logger "console;verbosity=normal" || sonuc=1
+    --filter "FullyQualifiedName~dradaRia.Tests.$sinif." --logger "console;verbosity=normal" 2>&1 | tee -a "$gunluk" || sonuc=1
 done
+echo "$(grep -c '^  Passed ' "$gunluk") passed, $(grep -c '^  Failed ' "$gunluk") failed"
+rm -f "$gunluk"
 exit $sonuc
