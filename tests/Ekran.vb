@@ -18,6 +18,8 @@ Public Module Ekran
     Private baslatildi As Boolean
     Private ReadOnly yuklendi As FieldInfo = GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance)
     Private yanitHatasi As Exception
+    Private baslatmaHatasi As Exception
+    Private asama As String
 
     Public ReadOnly Property Ana As Form1
         Get
@@ -29,7 +31,8 @@ Public Module Ekran
     ''' Runs eylem on the UI thread. Each modal form that opens meanwhile is handed to the first
     ''' answer that takes it (returns True); a message box that none takes gets its first button,
     ''' any other form is cancelled. A run still going after two minutes fails with the forms left
-    ''' open, which are then cancelled so that the next test can run.
+    ''' open, which are then cancelled so that the next test can run (if they do not close, every later
+    ''' run fails at once).
     ''' </summary>
     Public Sub Calistir(eylem As Action, ParamArray cevaplar() As Func(Of Form, Boolean))
         Baslat()
@@ -49,7 +52,11 @@ Public Module Ekran
             Dim acik = Application.OpenForms.Cast(Of Form).ToList()
             Dim liste = String.Join(" | ", acik.Select(Function(f) f.GetType().Name & " '" & If(MesajMetni(f), f.Text) & "' modal=" & f.Modal))
             arayuz.BeginInvoke(Sub() acik.AsEnumerable().Reverse().Where(Function(f) f.Visible AndAlso f.Modal).ToList().ForEach(Sub(f) f.DialogResult = DialogResult.Cancel))
-            calisma.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30))
+            If Not calisma.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30)) Then
+                ' The UI thread is still held: the later tests fail at once instead of waiting in turn.
+                asama = "önceki test bitmedi"
+                baslatmaHatasi = New TimeoutException(liste)
+            End If
             Throw New TimeoutException("Cevapsız kalan pencereler: " & liste)
         End If
         If hata Is Nothing Then hata = yanitHatasi
@@ -142,24 +149,36 @@ Public Module Ekran
         Sql("TRUNCATE stok_birim, recete_detay, recete, operasyon_detay, operasyon, uretim_tezgah, uretim_bolum, agac_takas, ihtiyac_listesi, yazilan_recete_listesi, stok_kart RESTART IDENTITY CASCADE;")
     End Sub
 
+    ''' <summary>
+    ''' Starts the UI thread once. A start that fails or is still going after two minutes fails this
+    ''' test and every later one at once, with the step where it stopped.
+    ''' </summary>
     Private Sub Baslat()
-        If baslatildi Then Return
-        baslatildi = True
-        Dim hazir As New ManualResetEventSlim()
-        Dim t As New Thread(Sub()
-                                arayuz = New Control()
-                                arayuz.CreateControl()
-                                Dim saat As New Windows.Forms.Timer With {.Interval = 50}
-                                AddHandler saat.Tick, AddressOf Yokla
-                                saat.Start()
-                                ProgramiAc()
-                                hazir.Set()
-                                Application.Run()
-                            End Sub)
-        t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        hazir.Wait()
+        If Not baslatildi Then
+            baslatildi = True
+            Dim hazir As New ManualResetEventSlim()
+            Dim t As New Thread(Sub()
+                                    Try
+                                        asama = "arayüz denetimi"
+                                        arayuz = New Control()
+                                        arayuz.CreateControl()
+                                        Dim saat As New Windows.Forms.Timer With {.Interval = 50}
+                                        AddHandler saat.Tick, AddressOf Yokla
+                                        saat.Start()
+                                        asama = "Form1 ve ayarları"
+                                        ProgramiAc()
+                                    Catch ex As Exception
+                                        baslatmaHatasi = ex
+                                    End Try
+                                    hazir.Set()
+                                    If baslatmaHatasi Is Nothing Then Application.Run()
+                                End Sub)
+            t.IsBackground = True
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            If Not hazir.Wait(TimeSpan.FromMinutes(2)) Then baslatmaHatasi = New TimeoutException("iki dakikada açılmadı")
+        End If
+        If baslatmaHatasi IsNot Nothing Then Throw New Exception("Program açılamadı (" & asama & ", DISPLAY=" & Environment.GetEnvironmentVariable("DISPLAY") & "): " & baslatmaHatasi.Message, baslatmaHatasi)
     End Sub
 
     ''' <summary>
@@ -177,11 +196,23 @@ Public Module Ekran
             ' A form whose Load still runs is left for a later tick: the program's Load pumps messages.
             If Not f.Visible OrElse Not f.Modal OrElse Not CBool(yuklendi.GetValue(f)) OrElse gorulen.Contains(f) Then Continue For
             gorulen.Add(f)
+            AddHandler f.VisibleChanged, AddressOf Gizlendi
             Dim mesaj = MesajMetni(f)
             If mesaj IsNot Nothing Then Mesajlar.Add(mesaj)
             ' The answer runs in the dialog's own loop, so the dialogs it opens are answered too.
             arayuz.BeginInvoke(Sub() Yanitla(f, mesaj))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' A default instance shown again without Dispose (a picker, FormMesaj, Form1's folder dialog) is
+    ''' the same Form: once hidden, its next showing is answered as a new one.
+    ''' </summary>
+    Private Sub Gizlendi(sender As Object, e As EventArgs)
+        Dim f = DirectCast(sender, Form)
+        If f.Visible Then Return
+        RemoveHandler f.VisibleChanged, AddressOf Gizlendi
+        gorulen.Remove(f)
     End Sub
 
     Private Sub Yanitla(f As Form, mesaj As String)
