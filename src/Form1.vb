@@ -1542,13 +1542,13 @@ Public Class Form1
         Dim sonuc As Integer = 0
         Try
             swModelDWG = swApp.ActiveDoc
+            ' Inside the Try: with no document open swModelDWG is Nothing, and the call below throws.
+            ' Kiliti Aç !
+            swModelDWG.ResolveAllLightWeightComponents(True)
         Catch ex As Exception
             MsgBox("Mutlaka bir montaj dosyası açık olmalıdır!")
             Exit Sub
         End Try
-
-        ' Kiliti Aç !
-        swModelDWG.ResolveAllLightWeightComponents(True)
 
 
         ' Components were resolved just above, so bodies and features are loaded. False asks for

@@ -34,13 +34,13 @@ Public Class FormGuncelle
 
     ''' <summary>
     ''' Accepts "," or "." as the decimal mark and parses independently of culture, so "12,5" and
-    ''' "12.5" both give 12.5. Text that does not parse, such as "" or "1.234,5" (which becomes
-    ''' "1.234.5"), is returned as the same string, and the driver then receives text. The number is a
-    ''' Double, because the SQLite ODBC driver refuses Decimal parameters.
+    ''' "12.5" both give 12.5D. Text that does not parse, such as "" or "1.234,5" (which becomes
+    ''' "1.234.5"), is returned as the same string, and the driver then receives text. On the Lokal
+    ''' connection the number is a Double, because the SQLite ODBC driver refuses Decimal parameters.
     ''' </summary>
     Private Function SayiDegeri(ByVal metin As String) As Object
-        Dim sayi As Double
-        If Double.TryParse(metin.Replace(",", "."), NumberStyles.Float, CultureInfo.InvariantCulture, sayi) Then Return sayi
+        Dim sayi As Decimal
+        If Decimal.TryParse(metin.Replace(",", "."), NumberStyles.Float, CultureInfo.InvariantCulture, sayi) Then Return If(Form1.vtTuru = "Lokal", CObj(CDbl(sayi)), sayi)
         Return metin
     End Function
 
@@ -95,7 +95,10 @@ Public Class FormGuncelle
                                                     "WHERE operasyon.stok_kod = ?" & vbCrLf & _
                                                     "ORDER BY operasyon_detay.operasyon_sira_no, operasyon_detay.sira_no;", TBStokKod.Text)
         ' With AutoGenerateColumns, the grid builds one column per query column, named after it.
-        ' operasyonlarDogruMu and VeriTabanaYaz read cells by these names.
+        ' operasyonlarDogruMu and VeriTabanaYaz read cells by these names. Mono binds a grid again
+        ' when its window is made, which would drop the columns set below when the tab is first
+        ' shown, so the window is made first.
+        Dim pencere As IntPtr = DataGridOperasyon.Handle
         DataGridOperasyon.DataSource = tablo
         DataGridOperasyon.AllowUserToAddRows = True
         DataGridOperasyon.AutoGenerateColumns = True
@@ -394,6 +397,7 @@ Public Class FormGuncelle
         'bütün alanların dolu olması gerekir
         'uygun veriolmalı
         For Each roww As DataGridViewRow In DataGridOperasyon.Rows
+            If BosSatir(roww) Then Continue For
             If roww.IsNewRow = False Then
                 If roww.Cells("tezgah_kod").Value.ToString = "" _
                     Or roww.Cells("sure_dk").Value.ToString = "" _
@@ -404,6 +408,13 @@ Public Class FormGuncelle
             End If
         Next
         Return True
+    End Function
+    ''' <summary>
+    ''' True for a row with no value in any cell. When the new row is first entered, Mono's grid commits an
+    ''' empty row to the table and takes the typing in another: the empty one is not an operation.
+    ''' </summary>
+    Private Function BosSatir(roww As DataGridViewRow) As Boolean
+        Return roww.Cells.Cast(Of DataGridViewCell).All(Function(c) c.Value Is Nothing OrElse c.Value.ToString = "")
     End Function
     ''' <summary>
     ''' Stock type and operation rows are checked before anything is written to the model.
@@ -806,6 +817,7 @@ Public Class FormGuncelle
             command.ExecuteNonQuery()
             'operasyon detay grid içeriğini yaz.
             For Each roww As DataGridViewRow In DataGridOperasyon.Rows
+                If BosSatir(roww) Then Continue For
                 If roww.IsNewRow = False Then
 
                     Try

@@ -176,7 +176,7 @@ Public Class FormIkinciBirimGiris
         Dim tmpIkinciBirim As String
         ' The designer limits the factor to 0–100000 with 10 decimals. The form reads "second unit
         ' X factor = stock unit", so a factor of 12 means one second unit equals 12 stock units.
-        Dim tmpKatsayi As Double = NumericUpDownKatsayi.Value
+        Dim tmpKatsayi As Decimal = NumericUpDownKatsayi.Value
         Dim tmpSn As Integer
 
         If ComboBoxStokBirim.SelectedItem IsNot Nothing Then
@@ -208,7 +208,8 @@ Public Class FormIkinciBirimGiris
         vtKomut.Parameters.AddWithValue("@stok_kod", tmpStokKod)
         vtKomut.Parameters.AddWithValue("@stok_birim", tmpStoBirim)
         vtKomut.Parameters.AddWithValue("@ikinci_birim", tmpIkinciBirim)
-        vtKomut.Parameters.AddWithValue("@katsayi", tmpKatsayi)
+        ' The SQLite ODBC driver of the Lokal connection refuses Decimal parameters: it gets a Double.
+        vtKomut.Parameters.AddWithValue("@katsayi", If(Form1.vtTuru = "Lokal", CObj(CDbl(tmpKatsayi)), tmpKatsayi))
 
         Try
             vtKomut.ExecuteNonQuery()

@@ -150,6 +150,22 @@ mass=7.25
         Return e.Handled
     End Function
 
+    ''' <summary>
+    ''' Shows the Operasyonlar tab, as a click on it does, and types an operation into the grid's new
+    ''' row cell by cell (kolon, metin, kolon, metin...), going on in the row the grid's cursor is in, as Tab does.
+    ''' </summary>
+    Private Shared Sub OperasyonYaz(f As FormGuncelle, ParamArray hucreler() As String)
+        f.TabControl1.SelectedTab = f.TabPage2
+        Dim satir = f.DataGridOperasyon.NewRowIndex
+        For i = 0 To hucreler.Length - 1 Step 2
+            f.DataGridOperasyon.CurrentCell = f.DataGridOperasyon.Rows(satir).Cells(hucreler(i))
+            f.DataGridOperasyon.BeginEdit(True)
+            f.DataGridOperasyon.EditingControl.Text = hucreler(i + 1)
+            f.DataGridOperasyon.EndEdit()
+            satir = f.DataGridOperasyon.CurrentCell.RowIndex
+        Next
+    End Sub
+
     Private Shared Function Ozellikler(dosya As String) As String()
         Return File.ReadAllLines(Klasor & dosya)
     End Function
@@ -175,8 +191,9 @@ mass=7.25
                 f.CBHammaddeBirim.SelectedItem = "KG"
                 f.AğırlığıAlToolStripMenuItem.PerformClick()
                 Assert.Equal("2,5", f.TBHammaddeMiktar.Text)
+                f.TBHammaddeMiktar.Text = "0,52"
+                f.TabControl1.SelectedTab = f.TabPage2
                 Assert.Equal({False, True, False}, {"sure_dk", "adam_adet", "aciklama"}.Select(Function(k) Engellenir(f.DataGridOperasyon, k, ","c)))
-                CType(f.DataGridOperasyon.DataSource, DataTable).Rows.Add(20, "ABKANT", 2.5, 2, "Büküm")
                 f.Button2.PerformClick()
                 Assert.False(f.Visible)
             End Sub},
@@ -189,15 +206,15 @@ mass=7.25
         Assert.Equal("HM-1,HM-2", hammaddeler)
 
         Dim ozellik = Ozellikler("GNC-P1.SLDPRT")
-        For Each satir As String In {"PARÇA NUMARASI=GNC-P1", "TANIM=Braket", "HammaddeKod=HM-2", "HammaddeAd=DKP Sac 2 mm", "HammaddeBirim=KG", "HammaddeMiktar=2,5",
+        For Each satir As String In {"PARÇA NUMARASI=GNC-P1", "TANIM=Braket", "HammaddeKod=HM-2", "HammaddeAd=DKP Sac 2 mm", "HammaddeBirim=KG", "HammaddeMiktar=0,52",
                            "AĞIRLIK=""SW-Mass@GNC-P1.SLDPRT""", "KG_AGIRLIK=2,5", "ÇİZEN=Ayşe", "StokTip=YARIMAMÜL", "Fason=No"}
             Assert.Contains(satir, ozellik)
         Next
         Assert.Equal("YARIMAMÜL ADET " & Yol & "GNC-P1.SLDPRT 150 0.0025",
                      Deger("SELECT stok_tip || ' ' || stok_birim || ' ' || dosya_yol || ' ' || en || ' ' || agirlik::float8 FROM stok_kart WHERE stok_kod = 'GNC-P1';"))
-        Assert.Equal("GNC-S1 ADET 1;HM-2 KG 2.5",
+        Assert.Equal("GNC-S1 ADET 1;HM-2 KG 0.52",
                      Deger("SELECT string_agg(stok_kod || ' ' || recete_birim || ' ' || recete_miktar, ';' ORDER BY stok_kod) FROM recete_detay WHERE recete_kod = 'GNC-P1';"))
-        Assert.Equal("10 LAZER 5 1;20 ABKANT 2.5 2",
+        Assert.Equal("10 LAZER 5 1",
                      Deger("SELECT string_agg(d.operasyon_sira_no || ' ' || d.tezgah_kod || ' ' || d.sure_dk || ' ' || d.adam_adet, ';' ORDER BY d.operasyon_sira_no) " &
                            "FROM operasyon_detay d JOIN operasyon o ON o.sira_no = d.master_sira_no WHERE o.stok_kod = 'GNC-P1';"))
     End Sub
@@ -215,6 +232,7 @@ mass=7.25
                 Assert.Equal({"GNC-A1", "Şase", "7,25", "YARIMAMÜL"}, {f.TBStokKod.Text, f.TBStokAd.Text, f.TBAgirlik.Text, f.cBStokTip.Text})
                 f.ButtonHammaddeSec.PerformClick()
                 Assert.Equal({"KM-1", "Kaynaklı Montaj", "ADET"}, {f.TBHammaddeKod.Text, f.TBHammaddeAd.Text, f.CBHammaddeBirim.Text})
+                OperasyonYaz(f, "operasyon_sira_no", "10", "tezgah_ad", "ABKANT", "sure_dk", "12,5", "adam_adet", "1", "aciklama", "Kaynak")
                 f.Button2.PerformClick()
                 Assert.False(f.Visible)
             End Sub,
@@ -242,6 +260,8 @@ mass=7.25
             Assert.Contains(satir, ozellik)
         Next
         Assert.Equal("YARIMAMÜL", Deger("SELECT stok_tip FROM stok_kart WHERE stok_kod = 'GNC-A1';"))
+        Assert.Equal("10 ABKANT 12.5 1 Kaynak", Deger("SELECT d.operasyon_sira_no || ' ' || d.tezgah_kod || ' ' || d.sure_dk || ' ' || d.adam_adet || ' ' || d.aciklama " &
+                                                      "FROM operasyon_detay d JOIN operasyon o ON o.sira_no = d.master_sira_no WHERE o.stok_kod = 'GNC-A1';"))
         Assert.Equal("GNC-P1 ADET 3;GNC-S1 ADET 1",
                      Deger("SELECT string_agg(stok_kod || ' ' || recete_birim || ' ' || recete_miktar, ';' ORDER BY stok_kod) FROM recete_detay WHERE recete_kod = 'GNC-A1';"))
     End Sub

@@ -132,6 +132,12 @@ Public Class SwIslerTest
     End Sub
 
     <Fact>
+    Public Sub Montajdan_dxf_belge_acik_degilken_programin_mesajini_verir()
+        SwIle(Nothing, Sub() Ana.MontajdanDWGDXFAlmaToolStripMenuItem.PerformClick(), Dugme(DialogResult.Yes))
+        Assert.Equal("Mutlaka bir montaj dosyası açık olmalıdır!", Mesajlar.Last())
+    End Sub
+
+    <Fact>
     Public Sub Yeniden_isimlendirme_dosyalari_ve_resimleri_gunceller()
         ' The project folder carries the name of the sub-assembly in it.
         Dim k = "/tmp/dradaria-t2-isim/Tambur", w = "\tmp\dradaria-t2-isim\Tambur\"

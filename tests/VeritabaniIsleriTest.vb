@@ -260,7 +260,7 @@ Public Class VeritabaniIsleriTest
                      f.ButtonIptal.PerformClick()
                      Sec(f.DataGridViewBirim, "ikinci_birim", "KG")
                      f.BirimiDüzenleToolStripMenuItem.PerformClick()
-                     f.NumericUpDownKatsayi.Value = 0.125D
+                     f.NumericUpDownKatsayi.Value = 15.7D
                      f.ButtonKaydet.PerformClick()
                      Sec(f.DataGridViewBirim, "ikinci_birim", "M")
                      f.BirimiSilToolStripMenuItem.PerformClick()
@@ -268,8 +268,8 @@ Public Class VeritabaniIsleriTest
                      f.Close()
                  End Sub))
         Gorundu("Aynı ikinci birim kaydı önceden oluşturulmuş")
-        Assert.Equal("KG=" & 0.125, katsayi)
-        Assert.Equal("TDB-V10/ADET/KG/0.125", Tablo("SELECT stok_kod || '/' || stok_birim || '/' || ikinci_birim || '/' || katsayi FROM stok_birim WHERE stok_kod <> 'TDB-H1'"))
+        Assert.Equal("KG=" & 15.7, katsayi)
+        Assert.Equal("TDB-V10/ADET/KG/15.7", Tablo("SELECT stok_kod || '/' || stok_birim || '/' || ikinci_birim || '/' || katsayi FROM stok_birim WHERE stok_kod <> 'TDB-H1'"))
     End Sub
 
     <Fact>
