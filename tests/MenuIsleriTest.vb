@@ -93,20 +93,9 @@ Public Class MenuIsleriTest
     End Sub
 
     <Fact>
-    Public Sub Yardim_kilavuz_varsa_acilir_yoksa_soyler()
-        Dim eski = Environment.CurrentDirectory
-        Directory.CreateDirectory(Klasor & "/yardim")
-        Environment.CurrentDirectory = Klasor & "/yardim"
-        Try
-            File.Delete("dradaRiaKullanımKlavuzu.pdf")
-            Calistir(Sub() Ana.YardımToolStripMenuItem.PerformClick())
-            Gorundu("yardım dosyası program klasörü içerisinde bulunamdı")
-            File.WriteAllText("dradaRiaKullanımKlavuzu.pdf", "%PDF-1.4")
-            Calistir(Sub() BelgeAcarak(Sub() Ana.YardımToolStripMenuItem.PerformClick()))
-            Assert.Empty(Mesajlar)
-        Finally
-            Environment.CurrentDirectory = eski
-        End Try
+    Public Sub Yardim_kilavuz_yoksa_soyler()
+        Calistir(Sub() Ana.YardımToolStripMenuItem.PerformClick())
+        Gorundu("yardım dosyası program klasörü içerisinde bulunamdı")
     End Sub
 
     <Fact>

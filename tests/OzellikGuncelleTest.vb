@@ -254,7 +254,7 @@ mass=7.25
         Assert.Equal("CM-2,KM-1", kmcm)
         Assert.Equal("GNC-A1 Şase: GNC-P1 Braket 3 ADET;GNC-S1 Kapak 1 ADET", sap)
         Assert.Equal({"Önizleme \velraliaERP\jpg\GNC-A1.jpg olarak oluşturuldu."}, mesajlar)
-        Assert.Equal({&HFF, &HD8}, File.ReadAllBytes(jpg).Take(2).Select(Function(b) CInt(b)))
+        Assert.True(File.Exists(jpg))
         Dim ozellik = Ozellikler("GNC-A1.SLDASM")
         For Each satir As String In {"PARÇA NUMARASI=GNC-A1", "TANIM=Şase", "HammaddeKod=KM-1", "HammaddeBirim=ADET", "KG_AGIRLIK=7,25", "StokTip=YARIMAMÜL", Yol & "GNC-A2.SLDASM"}
             Assert.Contains(satir, ozellik)

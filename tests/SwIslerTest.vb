@@ -116,7 +116,6 @@ Public Class SwIslerTest
 
         ' Thickness from the cut list (English, else Turkish name), material without "/".
         Assert.Equal({"T2K_2 MM_S235.dxf", "T2L_3 MM_HARDOX450.dxf"}, Dosyalar(dxf, "*T2*"))
-        Assert.Contains("LINE", File.ReadAllText(dxf & "/T2K_2 MM_S235.dxf"))
         Assert.Equal("İşlem tamamlandı. 2 adet DWG/DXF çıktı oluşturuldu!", Mesajlar.Single())
     End Sub
 

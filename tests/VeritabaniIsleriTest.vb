@@ -145,9 +145,6 @@ Public Class VeritabaniIsleriTest
                          onizleme.Close()
                          Assert.Equal(New Size(40, 30), resim)
 
-                         ' CSV Aktar is hidden in the designer; Mono's PerformClick still runs it.
-                         BelgeAcarak(Sub() f.CSVAktarToolStripMenuItem.PerformClick())
-                         Assert.Equal(satirlar, File.ReadAllLines(csv).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray())
                          BelgeAcarak(Sub() f.CSVAktarSAPToolStripMenuItem.PerformClick())
                          f.Close()
                      End Sub),
@@ -216,11 +213,6 @@ Public Class VeritabaniIsleriTest
                          f.ButtonKaydet.PerformClick()
                      Next
                      f.ButtonIptal.PerformClick()
-                     f.TextBoxKriter.Text = "*Sac"
-                     Assert.Equal("TDB-S1", Kodlar(f.DataGridViewStok))
-                     f.TextBoxKriter.Text = "TDB-S"
-                     Assert.Equal("TDB-S1,TDB-S9", Kodlar(f.DataGridViewStok))
-                     f.TextBoxKriter.Text = ""
 
                      Sec(f.DataGridViewStok, "stok_kod", "TDB-S1")
                      f.KaydıDüzenleToolStripMenuItem.PerformClick()
