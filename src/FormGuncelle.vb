@@ -35,12 +35,12 @@ Public Class FormGuncelle
     ''' <summary>
     ''' Accepts "," or "." as the decimal mark and parses independently of culture, so "12,5" and
     ''' "12.5" both give 12.5D. Text that does not parse, such as "" or "1.234,5" (which becomes
-    ''' "1.234.5"), is returned as the same string, and the driver then receives text. On the Lokal
-    ''' connection the number is a Double, because the SQLite ODBC driver refuses Decimal parameters.
+    ''' "1.234.5"), is returned as the same string, and the driver then receives text. A number goes
+    ''' through vtSayi (a Double on the Lokal connection).
     ''' </summary>
     Private Function SayiDegeri(ByVal metin As String) As Object
         Dim sayi As Decimal
-        If Decimal.TryParse(metin.Replace(",", "."), NumberStyles.Float, CultureInfo.InvariantCulture, sayi) Then Return If(Form1.vtTuru = "Lokal", CObj(CDbl(sayi)), sayi)
+        If Decimal.TryParse(metin.Replace(",", "."), NumberStyles.Float, CultureInfo.InvariantCulture, sayi) Then Return vtSayi(sayi)
         Return metin
     End Function
 

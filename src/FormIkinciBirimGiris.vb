@@ -208,8 +208,7 @@ Public Class FormIkinciBirimGiris
         vtKomut.Parameters.AddWithValue("@stok_kod", tmpStokKod)
         vtKomut.Parameters.AddWithValue("@stok_birim", tmpStoBirim)
         vtKomut.Parameters.AddWithValue("@ikinci_birim", tmpIkinciBirim)
-        ' The SQLite ODBC driver of the Lokal connection refuses Decimal parameters: it gets a Double.
-        vtKomut.Parameters.AddWithValue("@katsayi", If(Form1.vtTuru = "Lokal", CObj(CDbl(tmpKatsayi)), tmpKatsayi))
+        vtKomut.Parameters.AddWithValue("@katsayi", vtSayi(tmpKatsayi))
 
         Try
             vtKomut.ExecuteNonQuery()

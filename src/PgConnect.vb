@@ -62,6 +62,14 @@ Module PgConnect
 
     End Function
 
+    ''' <summary>
+    ''' A number as a parameter for vtBaglanti: the Decimal itself, or a Double on the Lokal connection,
+    ''' whose SQLite ODBC driver refuses Decimal parameters.
+    ''' </summary>
+    Public Function vtSayi(sayi As Decimal) As Object
+        Return If(Form1.vtTuru = "Lokal", CObj(CDbl(sayi)), sayi)
+    End Function
+
     Public Function vtAcSanal() As Boolean
 
         Try

@@ -45,10 +45,7 @@ Public Class MenuIsleriTest
     <Fact>
     Public Sub ResimArama_suzgec_ve_onizleme()
         OrnekAgac()
-        Dim jpg = Anadan(Function() Ana.jpgYolu).Replace("\", "/") & "/TDB-P111.jpg"
-        Using b As New Bitmap(20, 10)
-            b.Save(jpg, Imaging.ImageFormat.Jpeg)
-        End Using
+        Dim jpg = Onizleme(20, 10)
         Dim bulunan As New List(Of String)
         Dim resim As Size
         Try

@@ -63,6 +63,15 @@ Friend NotInheritable Class TdbOrnek
         Directory.CreateDirectory(Klasor)
     End Sub
 
+    ''' <summary>Writes a JPG preview of TDB-P111, en x boy pixels, into the program's jpgYolu; returns its path.</summary>
+    Friend Shared Function Onizleme(en As Integer, boy As Integer) As String
+        Dim jpg = Anadan(Function() Ana.jpgYolu).Replace("\", "/") & "/TDB-P111.jpg"
+        Using b As New Bitmap(en, boy)
+            b.Save(jpg, Imaging.ImageFormat.Jpeg)
+        End Using
+        Return jpg
+    End Function
+
     ''' <summary>Selects the row whose kolon holds deger, as a click on it does.</summary>
     Friend Shared Sub Sec(grid As DataGridView, kolon As String, deger As String)
         Dim r = grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(kolon).Value) = deger)
@@ -106,10 +115,7 @@ Public Class VeritabaniIsleriTest
     <Fact>
     Public Sub UrunAgaci_listesi_agaci_operasyonlari_onizlemesi_ve_CSV_dosyalari()
         OrnekAgac()
-        Dim jpg = Anadan(Function() Ana.jpgYolu).Replace("\", "/") & "/TDB-P111.jpg"
-        Using b As New Bitmap(40, 30)
-            b.Save(jpg, Imaging.ImageFormat.Jpeg)
-        End Using
+        Dim jpg = Onizleme(40, 30)
         Dim csv = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "/TDB-M100.csv"
         Dim satirlar = {"TDB-M100;TDB-M110;ADET;2", "TDB-M100;TDB-V10;ADET;4", "TDB-M110;TDB-P111;ADET;3", "TDB-M110;TDB-V10;ADET;1", "TDB-P111;TDB-H1;M2;" & 0.5F}
         Try
