@@ -11,8 +11,8 @@ Public Class FormAtolyeGiris
         ' Places the form at the bottom right of its screen's working area. For example, a
         ' 1920x1040 area and a 626x402 form give (1294, 638).
         Dim scr As Screen = Screen.FromPoint(Me.Location)
-        Dim pozX As Integer = scr.WorkingArea.Width - Me.Width
-        Dim pozY As Integer = scr.WorkingArea.Height - Me.Height
+        Dim pozX As Integer = scr.WorkingArea.Right - Me.Width
+        Dim pozY As Integer = scr.WorkingArea.Bottom - Me.Height
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New System.Drawing.Point(pozX, pozY)
 
@@ -70,11 +70,17 @@ Public Class FormAtolyeGiris
         Try
             ekleKmt.ExecuteNonQuery()
         Catch ex As Exception
-            MsgBox("Aynı Atölye önceden oluşturulmuş. Tekrar oluşturulamaz!", MsgBoxStyle.Critical, "YAZMA HATASI")
+            ' Only a unique-key failure ("23505" on PostgreSQL, "(19)" on SQLite) is a name that
+            ' exists already; any other error is shown as is.
+            If ex.Message.Contains("23505") Or ex.Message.Contains("(19)") Then
+                MsgBox("Aynı Atölye önceden oluşturulmuş. Tekrar oluşturulamaz!", MsgBoxStyle.Critical, "YAZMA HATASI")
+            Else
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "YAZMA HATASI")
+            End If
             Exit Sub
+        Finally
+            ekleKmt.Dispose()
         End Try
-
-        ekleKmt.Dispose()
 
         atolyeDoldur()
 
@@ -194,6 +200,8 @@ Public Class FormAtolyeGiris
             End If
 
             Exit Sub
+        Finally
+            ekleKmt.Dispose()
         End Try
 
         atolyeDoldur()

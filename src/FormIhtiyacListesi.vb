@@ -15,8 +15,8 @@ Public Class FormIhtiyacListesi
 
         ' Puts the form in the bottom-right corner of the working area. For example, a 1920x1040
         ' area and an 800x450 form give the point (1120, 590).
-        screenWidth = activeScreen.WorkingArea.Width - Me.Width
-        screenHeight = activeScreen.WorkingArea.Height - Me.Height
+        screenWidth = activeScreen.WorkingArea.Right - Me.Width
+        screenHeight = activeScreen.WorkingArea.Bottom - Me.Height
 
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New Point(screenWidth, screenHeight)
@@ -54,7 +54,8 @@ Public Class FormIhtiyacListesi
 
     Private Sub ButtonIhtiyacCikar_Click(sender As Object, e As EventArgs) Handles ButtonIhtiyacCikar.Click
         Dim adet As Decimal = NumericUpDown1.Value
-        ' A row must be selected in DataGridView1, or SelectedRows(0) throws.
+        ' A row must be selected in DataGridView1 (a filter that matches nothing leaves none).
+        If DataGridView1.SelectedRows.Count < 1 Then MsgBox("Bir seçim yapmalısınız!", vbCritical, "HATA!") : Exit Sub
         Dim receteStokKod As Object = DataGridView1.SelectedRows(0).Cells("stok_kod").Value
 
         If MessageBox.Show(receteStokKod & " Stok kodundan " & adet & " adet üretilmesi için gerekli malzeme ihtiyaç listesi oluşturulacaktır." & Chr(13) & "Devam edilsin mi?", "İşleme Başlama Onayı", MessageBoxButtons.YesNo) = DialogResult.No Then
@@ -98,13 +99,13 @@ Public Class FormIhtiyacListesi
         While Okuyucu.Read
 
             ' With the LEFT JOIN, a recipe line without a stok_kart row gives NULL in columns 3 to
-            ' 5, and GetString throws on NULL.
+            ' 5; the line is listed with an empty unit, type and name.
             stokKodu = Okuyucu.GetString(0)
             receteBirim = Okuyucu.GetString(1)
             receteMiktar = Okuyucu.GetDouble(2)
-            anaStokBirim = Okuyucu.GetString(3)
-            stokTip = Okuyucu.GetString(4)
-            stokAd = Okuyucu.GetString(5)
+            anaStokBirim = If(Okuyucu.IsDBNull(3), "", Okuyucu.GetString(3))
+            stokTip = If(Okuyucu.IsDBNull(4), "", Okuyucu.GetString(4))
+            stokAd = If(Okuyucu.IsDBNull(5), "", Okuyucu.GetString(5))
 
             ' Only HAMMADDE lines are converted from the recipe unit to the main stock unit. Other
             ' types are taken as they are.
@@ -235,34 +236,37 @@ Public Class FormIhtiyacListesi
         Komut.Parameters.Clear()
         Komut.Parameters.AddWithValue("recete_kod", gelenStokKod)
 
-        ' Each recursion level keeps its own reader open until its loop ends.
+        ' Each recursion level keeps its own reader open until its loop ends, or until an error
+        ' leaves it.
         Dim Okuyucu As Odbc.OdbcDataReader = Komut.ExecuteReader
 
         Dim stokKodu, stokAd, receteBirim, anaStokBirim, stokTip As String
         Dim receteMiktar, anaStokBirimMiktar As Double
 
-        While Okuyucu.Read
+        Try
+            While Okuyucu.Read
 
-            stokKodu = Okuyucu.GetString(0)
-            receteBirim = Okuyucu.GetString(1)
-            receteMiktar = Okuyucu.GetDouble(2)
-            anaStokBirim = Okuyucu.GetString(3)
-            stokTip = Okuyucu.GetString(4)
-            stokAd = Okuyucu.GetString(5)
+                stokKodu = Okuyucu.GetString(0)
+                receteBirim = Okuyucu.GetString(1)
+                receteMiktar = Okuyucu.GetDouble(2)
+                anaStokBirim = If(Okuyucu.IsDBNull(3), "", Okuyucu.GetString(3))
+                stokTip = If(Okuyucu.IsDBNull(4), "", Okuyucu.GetString(4))
+                stokAd = If(Okuyucu.IsDBNull(5), "", Okuyucu.GetString(5))
 
-            If stokTip = "HAMMADDE" Then
-                anaStokBirimMiktar = anaStokBirimindekiMiktariVer(stokKodu, receteBirim, anaStokBirim, receteMiktar)
-            Else
-                anaStokBirimMiktar = receteMiktar
-            End If
+                If stokTip = "HAMMADDE" Then
+                    anaStokBirimMiktar = anaStokBirimindekiMiktariVer(stokKodu, receteBirim, anaStokBirim, receteMiktar)
+                Else
+                    anaStokBirimMiktar = receteMiktar
+                End If
 
-            ' gelenMiktar is the parent's total, so quantities multiply down the levels. For
-            ' example, 10 products × 2 per product × 3 per child give 60.
-            anaStokBirimMiktar = anaStokBirimMiktar * gelenMiktar
-            listeyeEkle(stokKodu, stokAd, anaStokBirimMiktar, anaStokBirim, stokTip)
-        End While
-
-        Okuyucu.Close()
+                ' gelenMiktar is the parent's total, so quantities multiply down the levels. For
+                ' example, 10 products × 2 per product × 3 per child give 60.
+                anaStokBirimMiktar = anaStokBirimMiktar * gelenMiktar
+                listeyeEkle(stokKodu, stokAd, anaStokBirimMiktar, anaStokBirim, stokTip)
+            End While
+        Finally
+            Okuyucu.Close()
+        End Try
 
     End Function
 
@@ -284,9 +288,9 @@ Public Class FormIhtiyacListesi
         Komut.Parameters.AddWithValue("ikinci_birim", gelenReceteBirim)
         Dim Okuyucu As Odbc.OdbcDataReader = Komut.ExecuteReader
 
-        ' The result stays -1 when no row matches. When several rows match, the last one read
-        ' wins.
-        Dim anaStokBirimMiktar As Double = -1
+        ' With no matching row the quantity is taken as it is: a recipe unit that is the main
+        ' stock unit has no conversion row. When several rows match, the last one read wins.
+        Dim anaStokBirimMiktar As Double = gelenMiktar
 
         While Okuyucu.Read
             anaStokBirimMiktar = Okuyucu.GetDouble(0) * gelenMiktar
@@ -368,8 +372,8 @@ Public Class FormIhtiyacListesi
         End If
 
         ' The name is taken from the product selected now, which may differ from the one the list
-        ' was built for.
-        Dim defDosyaAdi As String = "İhtiyaçListesi_" & DataGridView1.SelectedRows(0).Cells("stok_kod").Value
+        ' was built for; with none selected it has no code.
+        Dim defDosyaAdi As String = "İhtiyaçListesi_" & If(DataGridView1.SelectedRows.Count > 0, DataGridView1.SelectedRows(0).Cells("stok_kod").Value, "")
         PgConnect.csvKaydet(DataGridViewListe, defDosyaAdi)
 
     End Sub

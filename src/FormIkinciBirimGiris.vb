@@ -12,8 +12,8 @@ Public Class FormIkinciBirimGiris
         Dim nerde As Screen = Screen.FromPoint(Me.Location)
         ' Puts the form in the bottom-right corner of the working area. For example, a 1920x1040
         ' working area and an 816x489 form give the point (1104, 551).
-        Dim X = nerde.WorkingArea.Width - Me.Width
-        Dim Y = nerde.WorkingArea.Height - Me.Height
+        Dim X = nerde.WorkingArea.Right - Me.Width
+        Dim Y = nerde.WorkingArea.Bottom - Me.Height
         StartPosition = FormStartPosition.Manual
         Me.Location = New Point(X, Y)
 
@@ -123,7 +123,8 @@ Public Class FormIkinciBirimGiris
     End Sub
 
     Private Sub YeniBirimToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles YeniBirimToolStripMenuItem.Click
-        If DataGridViewStok.RowCount >= 1 Then
+        ' The unit is added to the selected stock row, so one must be selected.
+        If DataGridViewStok.SelectedRows.Count >= 1 Then
             yeniKayit = True
             NumericUpDownKatsayi.Value = 1
             ' For a new unit the base unit comes from the stock row; when editing it comes from
@@ -153,7 +154,7 @@ Public Class FormIkinciBirimGiris
     End Sub
 
     Private Sub BirimiDüzenleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BirimiDüzenleToolStripMenuItem.Click
-        If DataGridViewBirim.RowCount >= 1 Then
+        If DataGridViewBirim.SelectedRows.Count >= 1 Then
             yeniKayit = False
             ekraniKilitle()
             ' This selects an entry only when the cell text equals one of the loaded units.
@@ -213,9 +214,10 @@ Public Class FormIkinciBirimGiris
         Try
             vtKomut.ExecuteNonQuery()
         Catch ex As Exception
-            ' Every failure first shows the duplicate message, then the real one. The entry panel
-            ' stays open so the user can change the values or cancel.
-            MsgBox("Aynı ikinci birim kaydı önceden oluşturulmuş. Tekrar oluşturulamaz!", MsgBoxStyle.Critical, "YAZMA HATASI")
+            ' A unique-key failure ("23505" on PostgreSQL, "(19)" on SQLite) first shows the
+            ' duplicate message; every failure shows the real one. The entry panel stays open so
+            ' the user can change the values or cancel.
+            If ex.Message.Contains("23505") Or ex.Message.Contains("(19)") Then MsgBox("Aynı ikinci birim kaydı önceden oluşturulmuş. Tekrar oluşturulamaz!", MsgBoxStyle.Critical, "YAZMA HATASI")
             MsgBox(ex.Message)
             Console.WriteLine(strSql)
             Exit Sub
@@ -362,7 +364,11 @@ Public Class FormIkinciBirimGiris
 
 
 
-    Private Sub DataGridViewStok_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridViewStok.KeyDown
+    ''' <summary>
+    ''' On key up, once an arrow key has moved the selection, so the units are those of the newly
+    ''' selected row.
+    ''' </summary>
+    Private Sub DataGridViewStok_KeyUp(sender As Object, e As KeyEventArgs) Handles DataGridViewStok.KeyUp
         DataGridViewStok_CellClick(sender, Nothing)
 
     End Sub

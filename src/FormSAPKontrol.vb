@@ -5,8 +5,8 @@ Public Class FormSAPKontrol
         ' leaves out the taskbar. For example, a 1920×1040 area and a 975×536 window give (945,
         ' 504).
         Dim current As Screen = Screen.FromPoint(Me.Location)
-        Dim x As Integer = current.WorkingArea.Width - Me.Width
-        Dim y As Integer = current.WorkingArea.Height - Me.Height
+        Dim x As Integer = current.WorkingArea.Right - Me.Width
+        Dim y As Integer = current.WorkingArea.Bottom - Me.Height
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New System.Drawing.Point(x, y)
         SapdanBilgiAl(FormGuncelle.stokKod)

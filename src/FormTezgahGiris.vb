@@ -11,9 +11,9 @@ Public Class FormTezgahGiris
         Dim tarayici As Screen = Screen.FromPoint(Me.Location)
 
         ' Places the form at the bottom-right of the working area. For example, a 1920×1040 area
-        ' and a 967×642 form give (953, 398).
-        Dim soluzaklik As Integer = tarayici.WorkingArea.Width - Me.Width
-        Dim usteuzaklik As Integer = tarayici.WorkingArea.Height - Me.Height
+        ' and a 967×642 form give (953, 398); a form larger than the area goes to its top left.
+        Dim soluzaklik As Integer = Math.Max(tarayici.WorkingArea.Left, tarayici.WorkingArea.Right - Me.Width)
+        Dim usteuzaklik As Integer = Math.Max(tarayici.WorkingArea.Top, tarayici.WorkingArea.Bottom - Me.Height)
 
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New Point(soluzaklik, usteuzaklik)
@@ -162,7 +162,8 @@ Public Class FormTezgahGiris
 
     Private Sub KayıtDüzenleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KayıtDüzenleToolStripMenuItem.Click
 
-        If DataGridViewTezgah.RowCount >= 1 Then
+        ' A row must be selected: its values are the ones edited.
+        If DataGridViewTezgah.SelectedRows.Count >= 1 Then
 
             yeniKayit = False
 

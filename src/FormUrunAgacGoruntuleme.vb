@@ -21,10 +21,10 @@ Public Class FormUrunAgacGoruntuleme
 
     Private Sub FormUrunAgacGoruntuleme_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim myScreen As Screen = Screen.FromPoint(Me.Location)
-        ' The offsets are measured from the desktop origin, not from WorkingArea.Left/Top. For
-        ' example, a 1920x1040 working area and a 943x642 form give (977, 398).
-        Dim LWidth = myScreen.WorkingArea.Width - Me.Width
-        Dim LHeight = myScreen.WorkingArea.Height - Me.Height
+        ' Bottom right of the screen's working area. For example, a 1920x1040 working area at the
+        ' origin and a 943x642 form give (977, 398).
+        Dim LWidth = myScreen.WorkingArea.Right - Me.Width
+        Dim LHeight = myScreen.WorkingArea.Bottom - Me.Height
         ' Manual is needed here, otherwise the start position would override the Location set
         ' below.
         StartPosition = FormStartPosition.Manual
@@ -212,7 +212,6 @@ Public Class FormUrunAgacGoruntuleme
             Case Else
                 MsgBox("Dosya uzantı hatası var: " & FormGuncelle.BaseFilenameExtension(gelenDosyaYolu(0)))
         End Select
-        newDoc = Form1.swApp.OpenDoc6(gelenDosyaYolu(0), swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", longstatus, longwarnings)
         'MODELDOC2 Geri dönüşüne bakılmalı.
         If longwarnings = swFileLoadWarning_e.swFileLoadWarning_AlreadyOpen Then
             Form1.swApp.ActivateDoc2(gelenDosyaYolu(0), False, longwarnings)
@@ -397,11 +396,13 @@ Public Class FormUrunAgacGoruntuleme
     End Sub
 
     ''' <summary>
-    ''' Writes one line, then recurses into that component's own recipe. Components already listed
-    ''' in the scratch table are skipped.
+    ''' Writes one line, then recurses into that component's own recipe. A component already listed
+    ''' in the scratch table keeps its line but is not expanded again.
     ''' </summary>
     Private Sub csvYaz(gelenSw As StreamWriter, gelenReceteKod As String, gelenMetin As String)
         gelenSw.WriteLine(gelenMetin)
+        ' Every line is written; only the first one of a component expands its recipe.
+        If receteOncedenYazilmisMi(gelenReceteKod) Then Exit Sub
         ' VT aç
         If Not vtAc() Then
             MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
@@ -421,12 +422,11 @@ Public Class FormUrunAgacGoruntuleme
         If DrMyreader.HasRows Then
             While DrMyreader.Read()
                 gelenStokKod = DrMyreader.GetString(0)
-                If Not receteOncedenYazilmisMi(gelenStokKod) Then
-                    yazilacakMetin = gelenReceteKod & ";" & gelenStokKod & ";" & DrMyreader.GetString(1) & ";" & DrMyreader.GetFloat(2)
-                    csvYaz(gelenSw, gelenStokKod, yazilacakMetin)
-                End If
+                yazilacakMetin = gelenReceteKod & ";" & gelenStokKod & ";" & DrMyreader.GetString(1) & ";" & DrMyreader.GetFloat(2)
+                csvYaz(gelenSw, gelenStokKod, yazilacakMetin)
             End While
         End If
+        DrMyreader.Close()
     End Sub
 
     ''' <summary>
@@ -460,6 +460,7 @@ Public Class FormUrunAgacGoruntuleme
                 SqlCmd.ExecuteNonQuery()
             End If
         End While
+        DrMyreader.Close()
         Return yanit
     End Function
 
@@ -521,6 +522,8 @@ Public Class FormUrunAgacGoruntuleme
             Using sw As New StreamWriter(cikisYolu, False, System.Text.Encoding.UTF8)
                 sw.WriteLine("Reçete Kodu; Alt Stok Kodu; Reçetedeki Birim; Reçetedeki Miktar")
                 While DrMyreader.Read()
+                    ' A selected item with no recipe lines comes back once, with no component.
+                    If DrMyreader.IsDBNull(1) Then Continue While
                     metinYaz = DrMyreader.GetString(0) & ";" & DrMyreader.GetString(1) & ";" & DrMyreader.GetString(2) & ";" & DrMyreader.GetFloat(3)
                     sw.WriteLine(metinYaz)
                 End While

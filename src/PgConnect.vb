@@ -357,7 +357,8 @@ Module PgConnect
             donecek(2) = "-"
         End Try
 
-        dtKayit.Close()
+        ' Nothing when ExecuteReader itself failed.
+        If dtKayit IsNot Nothing Then dtKayit.Close()
         cmdMaliyet.Dispose()
 
         Return donecek
@@ -554,8 +555,9 @@ Module PgConnect
                     outputFile.WriteLine(String.Join(";", values))
                 Next
 
-                Process.Start(excelKaydet.FileName)
             End Using
+            ' Opened once the writer has closed the file.
+            Process.Start(excelKaydet.FileName)
 
         End If
 
@@ -662,6 +664,7 @@ Module PgConnect
         Dim Rotation As Integer = 0
         Dim fontPageHeader As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.BOLD, BaseColor.BLUE)
         Dim chPageHeader As Chapter
+        Dim cikis As FileStream = Nothing
 
         Try
             Filecount = pdfFiles.Length
@@ -679,7 +682,7 @@ Module PgConnect
                     ' The first page size comes from page 1 of the first file. Margins are 18
                     ' points on every side.
                     NewDoc = New Document(CurrReader.GetPageSizeWithRotation(1), 18, 18, 18, 18)
-                    NewWriter = PdfWriter.GetInstance(NewDoc, New FileStream(outputPath, FileMode.Create))
+                    cikis = New FileStream(outputPath, FileMode.Create) : NewWriter = PdfWriter.GetInstance(NewDoc, cikis)
                 Catch exc As Exception
                     ' If the output file cannot be created, one retry is made under a " kopya.pdf"
                     ' name. Replace is case-sensitive and affects every ".pdf" in the path, so a
@@ -687,7 +690,7 @@ Module PgConnect
                     outputPath = outputPath.Replace(".pdf", " kopya.pdf")
                     Console.WriteLine(outputPath & " Olarak güncellenecek")
                     NewDoc = New Document(CurrReader.GetPageSizeWithRotation(1), 18, 18, 18, 18)
-                    NewWriter = PdfWriter.GetInstance(NewDoc, New FileStream(outputPath, FileMode.Create))
+                    cikis = New FileStream(outputPath, FileMode.Create) : NewWriter = PdfWriter.GetInstance(NewDoc, cikis)
                 End Try
 
                 With NewDoc
@@ -725,6 +728,8 @@ Module PgConnect
 
                         FileIndex += 1
                         If FileIndex < Filecount Then
+                            ' The pages taken from this file are written out before its reader closes.
+                            NewWriter.FreeReader(CurrReader) : CurrReader.Close()
                             CurrentFile = pdfFiles(FileIndex)
                             CurrReader = New iTextSharp.text.pdf.PdfReader(CurrentFile)
                             Pagecount = CurrReader.NumberOfPages
@@ -741,6 +746,10 @@ Module PgConnect
         Catch exc As Exception
 
             MsgBox(exc.Message + " - " & CurrentFile, MsgBoxStyle.OkOnly, "Hata!")
+        Finally
+            ' The files read and, after a failure, the file being written are released.
+            If CurrReader IsNot Nothing Then CurrReader.Close()
+            If Not MergePdfFiles AndAlso cikis IsNot Nothing Then cikis.Close()
         End Try
 
     End Function
@@ -821,11 +830,12 @@ Module PgConnect
                 ' text is returned.
                 stokAdi = dtKayit.GetString(0)
             End While
-            dtKayit.Close()
 
         Catch Exc As Exception
             MsgBox(Exc.Message.ToString, MsgBoxStyle.Critical, "Hata!")
         End Try
+        ' Closed after a failed read too, so the shared connection is free for the next command.
+        If dtKayit IsNot Nothing Then dtKayit.Close()
 
         cmdMaliyet.Dispose()
         Return stokAdi

@@ -115,14 +115,16 @@ Public Class VeritabaniIsleriTest
     <Fact>
     Public Sub UrunAgaci_listesi_agaci_operasyonlari_onizlemesi_ve_CSV_dosyalari()
         OrnekAgac()
+        Kart("TDB-P112", "Kapak", "YARIMAMÜL", "ADET")
         Dim jpg = Onizleme(40, 30)
-        Dim csv = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "/TDB-M100.csv"
+        Dim belgeler = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        Dim csv = belgeler & "/TDB-M100.csv"
         Dim satirlar = {"TDB-M100;TDB-M110;ADET;2", "TDB-M100;TDB-V10;ADET;4", "TDB-M110;TDB-P111;ADET;3", "TDB-M110;TDB-V10;ADET;1", "TDB-P111;TDB-H1;M2;" & 0.5F}
         Try
             Calistir(Sub() Ana.ÜrünAğacıGörüntülemeToolStripMenuItem.PerformClick(),
                      FormIcin(Of FormUrunAgacGoruntuleme)(
                      Sub(f)
-                         Assert.Equal("TDB-M100,TDB-M110,TDB-P111", Kodlar(f.DataGridView1))
+                         Assert.Equal("TDB-M100,TDB-M110,TDB-P111,TDB-P112", Kodlar(f.DataGridView1))
                          f.TextBoxKriter.Text = "*Yan"
                          Assert.Equal("TDB-P111", Kodlar(f.DataGridView1))
                          f.TextBoxKriter.Text = "+kaynak"
@@ -152,6 +154,9 @@ Public Class VeritabaniIsleriTest
                          Assert.Equal(New Size(40, 30), resim)
 
                          BelgeAcarak(Sub() f.CSVAktarSAPToolStripMenuItem.PerformClick())
+                         ' An item without recipe lines gives the header alone.
+                         Sec(f.DataGridView1, "stok_kod", "TDB-P112")
+                         BelgeAcarak(Sub() f.CSVAktarSAPToolStripMenuItem.PerformClick())
                          f.Close()
                      End Sub),
                      FormIcin(Of FormOperasyonGor)(
@@ -163,15 +168,20 @@ Public Class VeritabaniIsleriTest
                      End Sub))
             Assert.Empty(Mesajlar)
             Assert.Equal({"Reçete Kodu; Alt Stok Kodu; Reçetedeki Birim; Reçetedeki Miktar"}.Concat(satirlar).ToArray(), File.ReadAllLines(csv))
+            Assert.Equal({"Reçete Kodu; Alt Stok Kodu; Reçetedeki Birim; Reçetedeki Miktar"}, File.ReadAllLines(belgeler & "/TDB-P112.csv"))
         Finally
             File.Delete(jpg)
             File.Delete(csv)
+            File.Delete(belgeler & "/TDB-P112.csv")
         End Try
     End Sub
 
     <Fact>
     Public Sub IhtiyacListesi_alt_montajlar_ikinci_birim_operasyonlar_suzgecler_ve_CSV()
         OrnekAgac()
+        ' Raw material in its own unit (no conversion row), and a line without a stock card.
+        Satir("TDB-M110", "TDB-H1", "KG", 2)
+        Satir("TDB-M100", "TDB-X9", "ADET", 1)
         Dim csv = Klasor & "/ihtiyac.csv"
         File.Delete(csv)
         Dim liste As String = Nothing
@@ -179,6 +189,9 @@ Public Class VeritabaniIsleriTest
         Calistir(Sub() Ana.İhtiyaçListesiToolStripMenuItem.PerformClick(),
                  FormIcin(Of FormIhtiyacListesi)(
                  Sub(f)
+                     f.TextBoxKriter.Text = "YOK"   ' no product left to choose
+                     f.ButtonIhtiyacCikar.PerformClick()
+                     f.TextBoxKriter.Text = ""
                      Sec(f.DataGridView1, "stok_kod", "TDB-M100")
                      f.NumericUpDown1.Value = 2
                      f.ButtonIhtiyacCikar.PerformClick()
@@ -189,18 +202,20 @@ Public Class VeritabaniIsleriTest
                          m.PerformClick()
                          suzulen.Add(Kodlar(f.DataGridViewListe))
                      Next
+                     f.TextBoxKriter.Text = "YOK"
                      BelgeAcarak(Sub() f.CSVKaydetToolStripMenuItem.PerformClick())
                      f.Close()
                  End Sub), Dugme(DialogResult.Yes), DosyaSec(csv))
-        Assert.Contains("TDB-M100 Stok kodundan 2 adet", Mesajlar(0))
-        ' 2 x (2 x 3) Yan Sac x 0.5 M2 x 8 KG; Vida 2 x 4 + 4 x 1; Lazer 12 x 1.5 min; men 2 x 10 x 2 + 18.
-        Assert.Equal("AdamDakika=58 AdamDakika,Kaynak-1=20 Dakika,Lazer-1=18 Dakika,TDB-H1=48 KG,TDB-M110=4 ADET,TDB-P111=12 ADET,TDB-V10=12 ADET", liste)
+        Gorundu("Bir seçim yapmalısınız!")
+        Gorundu("TDB-M100 Stok kodundan 2 adet")
+        ' 2 x (2 x 3) Yan Sac x 0.5 M2 x 8 KG + 2 x 2 x 2 KG; Vida 2 x 4 + 4 x 1; Lazer 12 x 1.5 min; men 2 x 10 x 2 + 18.
+        Assert.Equal("AdamDakika=58 AdamDakika,Kaynak-1=20 Dakika,Lazer-1=18 Dakika,TDB-H1=56 KG,TDB-M110=4 ADET,TDB-P111=12 ADET,TDB-V10=12 ADET,TDB-X9=2 ", liste)
         Assert.Equal({"TDB-H1", "TDB-V10", "TDB-M110,TDB-P111", "Kaynak-1,Lazer-1", "AdamDakika",
-                      "AdamDakika,Kaynak-1,Lazer-1,TDB-H1,TDB-M110,TDB-P111,TDB-V10"}, suzulen)
+                      "AdamDakika,Kaynak-1,Lazer-1,TDB-H1,TDB-M110,TDB-P111,TDB-V10,TDB-X9"}, suzulen)
         Dim dosya = File.ReadAllLines(csv)
         Assert.Equal("stok_kod;stok_ad;stok_tip;miktar;birim", dosya(0))
-        Assert.Equal(8, dosya.Length)
-        Assert.Contains("TDB-H1;DKP Sac;HAMMADDE;48;KG", dosya)
+        Assert.Equal(9, dosya.Length)
+        Assert.Contains("TDB-H1;DKP Sac;HAMMADDE;56;KG", dosya)
     End Sub
 
     <Fact>
@@ -249,6 +264,17 @@ Public Class VeritabaniIsleriTest
                      Assert.Equal("TDB-V10", Kodlar(f.DataGridViewStok))
                      f.TextBoxKriter.Text = "*Vi"
                      Assert.Equal("TDB-V10", Kodlar(f.DataGridViewStok))
+                     ' With no row chosen, neither a new unit nor an edit starts.
+                     f.DataGridViewStok.ClearSelection()
+                     f.YeniBirimToolStripMenuItem.PerformClick()
+                     f.TextBoxKriter.Text = ""
+                     ' The up arrow from TDB-M100 (no units) shows the units of TDB-H1, the row it moves to.
+                     Sec(f.DataGridViewStok, "stok_kod", "TDB-M100")
+                     For Each olay In {"OnKeyDown", "OnKeyUp"}
+                         GetType(Control).GetMethod(olay, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.DataGridViewStok, {New KeyEventArgs(Keys.Up)})
+                     Next
+                     Assert.Equal("M2", Kodlar(f.DataGridViewBirim, "ikinci_birim"))
+                     f.TextBoxKriter.Text = "TDB-V"
                      For Each birim In {"KG", "M", "KG"}   ' KG twice: the second is refused
                          f.YeniBirimToolStripMenuItem.PerformClick()
                          f.ComboBoxStokBirim.SelectedItem = birim
@@ -256,6 +282,8 @@ Public Class VeritabaniIsleriTest
                          f.ButtonKaydet.PerformClick()
                      Next
                      f.ButtonIptal.PerformClick()
+                     f.DataGridViewBirim.ClearSelection()
+                     f.BirimiDüzenleToolStripMenuItem.PerformClick()
                      Sec(f.DataGridViewBirim, "ikinci_birim", "KG")
                      f.BirimiDüzenleToolStripMenuItem.PerformClick()
                      f.NumericUpDownKatsayi.Value = 15.7D
@@ -282,6 +310,8 @@ Public Class VeritabaniIsleriTest
                          f.TextBoxTezgah.Text = "TDB-T1"
                          f.ButtonKaydet.PerformClick()
                      Next
+                     f.DataGridViewTezgah.ClearSelection()
+                     f.KayıtDüzenleToolStripMenuItem.PerformClick()   ' no row chosen: nothing to edit
                      Sec(f.DataGridViewTezgah, "tezgah_ad", "Kaynak-1")
                      f.KayıtDüzenleToolStripMenuItem.PerformClick()
                      f.ComboBoxAtolye.SelectedItem = "Lazer"
