@@ -226,8 +226,8 @@ Public Class Form1
         ' Puts the form in the bottom-right corner of the working area. A 1920-pixel-wide area and
         ' a 257-pixel-wide form give x = 1663.
         Dim screen As Screen = Screen.FromPoint(Me.Location)
-        Dim x As Integer = screen.WorkingArea.Width - Me.Width
-        Dim y As Integer = screen.WorkingArea.Height - Me.Height
+        Dim x As Integer = screen.WorkingArea.Right - Me.Width
+        Dim y As Integer = screen.WorkingArea.Bottom - Me.Height
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New Point(x, y)
 
@@ -365,12 +365,13 @@ Public Class Form1
             anaStokKod = Okuyucu.GetString(2)
 
 
-            ' A row's predecessor has children when the current item number is longer, for example
-            ' "1" followed by "1.1". Only then is the predecessor's recipe deleted. Equal lengths,
-            ' as in "1.1" then "1.2", delete nothing. The comparison counts characters, not dots.
+            ' A row's predecessor has children when the current item number has more levels, for
+            ' example "1" followed by "1.1". Only then is the predecessor's recipe deleted. Equal
+            ' levels, as in "1.1" then "1.2" or "9" then "10", delete nothing. The levels are
+            ' counted by the dots, not by the characters.
             If receteKoduOnceki <> "" Then
                 ' Reçete henüz silinmemiş
-                If receteKodu.Length > receteKoduOnceki.Length Then
+                If receteKodu.Split("."c).Length > receteKoduOnceki.Split("."c).Length Then
                     If receteSil(stokKodOnceki) = False Then
                         MsgBox(stokKodOnceki & " Reçete kodu silinemedi!")
                     End If
@@ -871,6 +872,7 @@ Public Class Form1
         Dim sqlKomut As String
 
         If vtAc() = False Then
+            s.Close() : Cursor = Cursors.Default
             MsgBox("VT bağlantısı yok!", MsgBoxStyle.Critical, "HATA!")
             Exit Sub
         End If
@@ -910,11 +912,9 @@ Public Class Form1
         Finally
             Okuyucu.Close()
             Komut.Dispose()
+            s.Close()
+            Cursor = Cursors.Default
         End Try
-
-        s.Close()
-
-        Cursor = Cursors.Default
 
         System.Diagnostics.Process.Start(dosyaYol)
 
@@ -1129,6 +1129,8 @@ Public Class Form1
     Private Sub RemoveMaterialFromAllComponents(swAssem As AssemblyDoc)
         Dim swRootComp As Component2
 
+        ' Lightweight components have no model to read the material from until they are resolved.
+        swAssem.ResolveAllLightWeightComponents(True)
         swRootComp = CType(swAssem, ModelDoc2).ConfigurationManager.ActiveConfiguration.GetRootComponent
 
         RemoveMaterialFromChildren(swRootComp)
@@ -1232,7 +1234,9 @@ Public Class Form1
                         ' Küçük harfl için kopyaladım. :(
                         swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocASSEMBLY, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", sdad, sdadOut)
                     Case Else
+                        ' Nothing was opened for this file, so no preview is saved for it.
                         MsgBox("Dosya uzantı hatası var: " & FormGuncelle.BaseFilenameExtension(dosyaYol))
+                        Continue For
                 End Select
 
                 swTempModel.Visible = True
@@ -1598,13 +1602,16 @@ Public Class Form1
         For k = 0 To UBound(myChildren)
             Try
                 swComp = CType(myChildren(k), SolidWorks.Interop.sldworks.Component2)
-                ' Assemblies have no bodies of their own and are skipped.
-                If FormGuncelle.Filename(swComp.GetPathName.ToString).Contains(".SLDASM") Then Continue For ' Montajda Body çıkmıyor.
+                ' Assemblies have no bodies of their own and are skipped, whatever the case of the extension.
+                If FormGuncelle.Filename(swComp.GetPathName.ToString).ToUpper.Contains(".SLDASM") Then Continue For ' Montajda Body çıkmıyor.
 
                 ' Çok sorunlu burası bir takım processlere bile geçmiyor bu işlem.
                 swBody2 = CType(CType(swComp.GetBodies3(swBodyType_e.swSolidBody, bodyObj), System.Array).GetValue(0), SolidWorks.Interop.sldworks.IBody2)
             Catch ex As Exception
                 MsgBox(ex.ToString & swComp.GetPathName.ToString)
+                ' A component without a readable body (a suppressed part, say) is not tested with
+                ' the body of the one before it.
+                Continue For
             End Try
 
 
@@ -1680,6 +1687,8 @@ Public Class Form1
 
             swApp.CloseDoc(Okuyucu.GetString(0))
         End While
+        Okuyucu.Close()
+        Komut.Dispose()
 
         MsgBox("İşlem tamam :)" & vbCr & vbCr & "Toplam: " & sonuc & " adet çıktı oluşturulmuştur.")
 
@@ -1889,10 +1898,10 @@ Public Class Form1
 
 
         ' Kilitli olmasın, açılsın. Ama resmin öyle olmamasını sağla.
-        If dosyaKilitliMi(pdfDosyaYol) Then
-            ' Checked before anything is written, so a locked target stops the run before any
-            ' export.
-            MsgBox(pdfDosyaYol & " dosyası açık veya kilitli! Kapatarak yeniden deneyin.", MsgBoxStyle.Critical, "Hata!")
+        If dosyaKilitliMi(pdfDosyaYol) OrElse dosyaKilitliMi(pdfDosyaYol2) Then
+            ' Checked before anything is written, so a locked target (the assembly's PDF, or the
+            ' merged one that the last run opened) stops the run before any export.
+            MsgBox(If(dosyaKilitliMi(pdfDosyaYol), pdfDosyaYol, pdfDosyaYol2) & " dosyası açık veya kilitli! Kapatarak yeniden deneyin.", MsgBoxStyle.Critical, "Hata!")
             Exit Sub
         End If
 

@@ -130,8 +130,8 @@ Public Class FormGuncelle
     ''' </summary>
     Private Sub FormGuncelle_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim myScreen As Screen = Screen.FromPoint(Me.Location)
-        Dim x As Integer = myScreen.WorkingArea.Width - Me.Width
-        Dim y As Integer = myScreen.WorkingArea.Height - Me.Height
+        Dim x As Integer = myScreen.WorkingArea.Right - Me.Width
+        Dim y As Integer = myScreen.WorkingArea.Bottom - Me.Height
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New Point(x, y)
 
@@ -811,7 +811,7 @@ Public Class FormGuncelle
             'operasyon detay eski kayıtları sil
             command.Parameters.Clear()
             ' All detail rows of this master are replaced by the grid contents. A row whose insert
-            ' fails is skipped and is then missing from the database.
+            ' fails is reported and skipped, and the form stays open so it can be corrected.
             command.CommandText = "DELETE FROM operasyon_detay WHERE master_sira_no = ?;"
             command.Parameters.AddWithValue("?", opMasterSiraNo)
             command.ExecuteNonQuery()
@@ -835,6 +835,8 @@ Public Class FormGuncelle
                         command.ExecuteNonQuery()
                     Catch ex As Exception
                         Console.WriteLine("Alan boş!!!")
+                        MsgBox("Yazma hatası: " & ex.Message, vbCritical, "HATA!")
+                        cikisIptal = True
                         Continue For
                     End Try
                 End If
@@ -1266,7 +1268,7 @@ Public Class FormGuncelle
     ''' </summary>
     Private Sub HammaddeBirimDoldur()
         Me.Cursor = Cursors.WaitCursor
-        If vtAc() = False Then MsgBox("VT bağlantısı yok!", vbCritical, "HATA!") : Exit Sub
+        If vtAc() = False Then Me.Cursor = Cursors.Default : MsgBox("VT bağlantısı yok!", vbCritical, "HATA!") : Exit Sub
 
         Dim query As String = "SELECT ikinci_birim FROM stok_birim WHERE stok_kod = ?"
         Dim command As New OdbcCommand(query, vtBaglanti)
@@ -1291,7 +1293,7 @@ Public Class FormGuncelle
     ''' </summary>
     Private Sub StokBirimleriAktarKullanma()
         Me.Cursor = Cursors.WaitCursor
-        If vtAc() = False Then MsgBox("VT bağlantısı yok!", vbCritical, "HATA!") : Exit Sub
+        If vtAc() = False Then Me.Cursor = Cursors.Default : MsgBox("VT bağlantısı yok!", vbCritical, "HATA!") : Exit Sub
 
         Dim query As String = "SELECT stok_kod, stok_birim FROM stok_kart WHERE stok_tip = 'HAMMADDE';"
         Dim command As New OdbcCommand(query, vtBaglanti)
@@ -1448,7 +1450,8 @@ Public Class FormGuncelle
     End Sub
 
     Private Sub DataGridOperasyon_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridOperasyon.CellMouseUp
-        If e.Button = MouseButtons.Right Then
+        ' A column header has row index -1 and no row to choose.
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 Then
             DataGridOperasyon.Rows(e.RowIndex).Selected = True
             operasyonSiraNo = e.RowIndex    'seçilen satır no'nun tutuluyor. Sağ tıklanan yer farklı olabilir.
             sender.CurrentCell = sender.Rows(e.RowIndex).Cells(1)

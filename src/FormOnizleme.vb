@@ -10,7 +10,7 @@ Public Class FormOnizleme
         ' Bottom right of the working area, as the other forms.
         Dim scr As Screen = Screen.FromPoint(Me.Location)
         Me.StartPosition = FormStartPosition.Manual
-        Me.Location = New Point(scr.WorkingArea.Width - Me.Width, scr.WorkingArea.Height - Me.Height)
+        Me.Location = New Point(scr.WorkingArea.Right - Me.Width, scr.WorkingArea.Bottom - Me.Height)
 
         Dim resimYolu As String = FormArama.GelenYolOnizleme
         If Not File.Exists(resimYolu) Then

@@ -11,7 +11,7 @@ Public Class FormOperasyonGor
         ' Bottom right of the working area, as the other forms.
         Dim scr As Screen = Screen.FromPoint(Me.Location)
         Me.StartPosition = FormStartPosition.Manual
-        Me.Location = New Point(scr.WorkingArea.Width - Me.Width, scr.WorkingArea.Height - Me.Height)
+        Me.Location = New Point(scr.WorkingArea.Right - Me.Width, scr.WorkingArea.Bottom - Me.Height)
 
         Dim stokKod As String = FormUrunAgacGoruntuleme.stokKod
         Me.Text = "Operasyonlar - " & stokKod

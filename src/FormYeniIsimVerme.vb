@@ -26,8 +26,8 @@ Public Class FormYeniIsimVerme
         ' Form sağ alt köşeye yerleştirilmesi
         Dim ekran As Screen = Screen.FromPoint(Me.Location)
         ' Bottom-right corner of the working area, so the taskbar does not cover the window.
-        Dim rightBottomX As Integer = ekran.WorkingArea.Width - Me.Width
-        Dim rightBottomY As Integer = ekran.WorkingArea.Height - Me.Height
+        Dim rightBottomX As Integer = ekran.WorkingArea.Right - Me.Width
+        Dim rightBottomY As Integer = ekran.WorkingArea.Bottom - Me.Height
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New Point(rightBottomX, rightBottomY)
 
@@ -140,6 +140,9 @@ Public Class FormYeniIsimVerme
             End If
 
             If isimDegistirmeLog <> "" Then
+                ' The top assembly kept its name (not selected, or its rename failed): the log is
+                ' named after it, as step 2 looks for it.
+                If Not isimDegistirmeDosyasi.EndsWith(".txt") Then isimDegistirmeDosyasi &= FormGuncelle.BaseFilename(modelDoc.GetPathName) & ".txt"
                 Console.WriteLine("İsim Değiştirme Dosyası: " & isimDegistirmeDosyasi)
                 ' False overwrites a log file from an earlier run.
                 Dim objWriter As New System.IO.StreamWriter(isimDegistirmeDosyasi, False)
@@ -332,6 +335,7 @@ Public Class FormYeniIsimVerme
         Dim swModel As ModelDoc2
         Dim txtDosya As String
         swModel = Form1.swApp.ActiveDoc
+        If swModel Is Nothing Then MsgBox("Lütfen öncelikle montaj dosyası açın!") : Return
         Dim modelPath As String
         modelPath = swModel.GetPathName
 
@@ -380,20 +384,23 @@ Public Class FormYeniIsimVerme
         Dim eskiAd As String
         Dim yeniAd As String
         Dim eskiYeni() As String
-        Do
-            ' Each line must be "oldPath|newPath". The writer ends lines with vbCr, which ReadLine
-            ' accepts as a line break. The file is written only when non-empty, so the first read
-            ' finds a line.
-            eskiYeni = sReader.ReadLine.Split("|")
+        Try
+            Do
+                ' Each line must be "oldPath|newPath". The writer ends lines with vbCr, which ReadLine
+                ' accepts as a line break. The file is written only when non-empty, so the first read
+                ' finds a line.
+                eskiYeni = sReader.ReadLine.Split("|")
 
-            eskiAd = eskiYeni(0)
-            yeniAd = eskiYeni(1)
+                eskiAd = eskiYeni(0)
+                yeniAd = eskiYeni(1)
 
-            dosyalariGuncelle(eskiAd, yeniAd)
+                dosyalariGuncelle(eskiAd, yeniAd)
 
-        Loop Until sReader.EndOfStream
-
-        sReader.Close()
+            Loop Until sReader.EndOfStream
+        Finally
+            ' Closed on a failed line too, so the log file is not left locked.
+            sReader.Close()
+        End Try
     End Sub
 
     Private Function dosyalariGuncelle(ByVal eskiAd As String, ByVal yeniAd As String)

@@ -123,6 +123,11 @@ Public Class UrunAgac
         agac.Nodes.Clear()
         swApp = CreateObject("SldWorks.Application")
         swModel = swApp.ActiveDoc
+        If swModel Is Nothing Then
+            Me.Cursor = Cursors.Default
+            MsgBox("Henüz bir seçim yapılmamış!", MsgBoxStyle.Critical, "Hata!")
+            Exit Sub
+        End If
         swConf = swModel.ConfigurationManager.ActiveConfiguration
         swRootComp = swConf.GetRootComponent3(True)
 
@@ -153,10 +158,11 @@ Public Class UrunAgac
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim nodes As TreeNode()
 
-        ' Only top-level nodes are searched, and Button1 must have run first so that nodes(0)
-        ' exists.
+        ' Only top-level nodes are searched. Before Button1 has run there is no root, and the
+        ' count shown is 0.
         nodes = agac.Nodes.Find("kök", False)
         MsgBox(nodes.Length)
+        If nodes.Length = 0 Then Exit Sub
         For Each eleman In ListBox1.Items
             ' Items are added flat under the root with their "+" text kept, and pressing twice
             ' adds them again.
@@ -169,6 +175,7 @@ Public Class UrunAgac
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ' Find compares node keys (Name), not Text, and only the root was given a key.
+        If agac.SelectedNode Is Nothing Then MsgBox("Henüz bir seçim yapılmamış!", MsgBoxStyle.Critical, "Hata!") : Exit Sub
         MsgBox(agac.Nodes.Find(agac.SelectedNode.Text, False).Length)
     End Sub
 End Class

@@ -1,3 +1,4 @@
+Imports System.Data.Odbc
 Imports System.Globalization
 Imports System.IO
 Imports System.Threading
@@ -264,6 +265,24 @@ mass=7.25
                                                       "FROM operasyon_detay d JOIN operasyon o ON o.sira_no = d.master_sira_no WHERE o.stok_kod = 'GNC-A1';"))
         Assert.Equal("GNC-P1 ADET 3;GNC-S1 ADET 1",
                      Deger("SELECT string_agg(stok_kod || ' ' || recete_birim || ' ' || recete_miktar, ';' ORDER BY stok_kod) FROM recete_detay WHERE recete_kod = 'GNC-A1';"))
+    End Sub
+
+    <Fact>
+    Public Sub Kaydet_yazilamayan_operasyonu_bildirir_ve_form_acik_kalir()
+        Veri()
+        Dim mesajlar = Guncelle("GNC-P1.SLDPRT", {"GNC-P1.SLDPRT"}, {
+            Sub(f)
+                f.TBHammaddeMiktar.Text = "1"
+                OperasyonYaz(f, "operasyon_sira_no", "10", "tezgah_ad", "ABKANT", "sure_dk", "2", "adam_adet", "1", "aciklama", "Büküm")
+                ' Another user deletes the machine before the save, so its operation row cannot be written.
+                Using komut As New OdbcCommand("DELETE FROM uretim_tezgah WHERE tezgah_ad = 'ABKANT';", vtBaglanti)
+                    komut.ExecuteNonQuery()
+                End Using
+                f.Button2.PerformClick()
+                Assert.True(f.Visible)
+            End Sub})
+        Assert.Contains(mesajlar, Function(m) m.StartsWith("Yazma hatası"))
+        Assert.Equal(0L, Deger("SELECT count(*) FROM operasyon_detay;"))
     End Sub
 
     <Fact>

@@ -122,6 +122,8 @@ Public Class SwIslerTest
     <Fact>
     Public Sub Montajdaki_sac_parcalardan_adetli_dxf_alinir()
         Dim w = Montaj("dxf15")
+        ' A suppressed instance has no body: it is not counted with the part read before it.
+        File.AppendAllText("/tmp/dradaria-t2-dxf15/T2A.SLDASM", w & "T2L.SLDPRT|suppressed" & vbLf)
         Dim dxf = Temiz(False)
         SwIle(w & "T2A.SLDASM", Sub() Ana.MontajdanDWGDXFAlmaToolStripMenuItem.PerformClick(), Dugme(DialogResult.Yes))
 
@@ -188,6 +190,38 @@ Public Class SwIslerTest
         Assert.Equal("İşlem tamamlandı.", Mesajlar.Last())
     End Sub
 
+    <Fact>
+    Public Sub Yeniden_isimlendirme_ust_montaj_adi_kalinca_gunluk_onun_adini_alir_belge_yokken_uyarir()
+        Dim k = "/tmp/dradaria-t2-isim2", w = "\tmp\dradaria-t2-isim2\"
+        If Directory.Exists(k) Then Directory.Delete(k, True)
+        Directory.CreateDirectory(k)
+        Yaz(k & "/Konveyor.SLDASM", "[components]", w & "Pim.SLDPRT")
+        Yaz(k & "/Pim.SLDPRT", "[properties]", "TANIM=Pim")
+        Yaz(k & "/Pim.SLDDRW", "[references]", w & "Pim.SLDPRT")
+        ' The top assembly's new name is taken, so its rename fails and it keeps its name.
+        Yaz(k & "/32506-02.SLDASM", "[components]")
+
+        SwIle(w & "Konveyor.SLDASM", Sub() Ana.YenidenİsimlendirmeToolStripMenuItem.PerformClick(),
+              FormIcin(Of FormYeniIsimVerme)(Sub(f)
+                                                 Try
+                                                     f.TBProjeKodu.Text = "2506"
+                                                     f.TBBaslangicSn.Text = "1"
+                                                     f.Button1.PerformClick()
+                                                     Ana.swApp.ActiveDoc.Save3(1, 0, 0)
+                                                     f.ButtonResimGuncelle.PerformClick()
+                                                     BelgeleriKapat()
+                                                     f.ButtonResimGuncelle.PerformClick()
+                                                 Finally
+                                                     f.Close()
+                                                 End Try
+                                             End Sub))
+
+        Assert.Equal(w & "Pim.SLDPRT|" & w & "32506-01.SLDPRT", File.ReadAllText(k & "/Konveyor.txt").Split(vbCr)(0))
+        Assert.True(File.Exists(k & "/32506-01.SLDDRW"))
+        Assert.Contains("İşlem tamamlandı.", Mesajlar)
+        Assert.Equal("Lütfen öncelikle montaj dosyası açın!", Mesajlar.Last())
+    End Sub
+
     ''' <summary>Stock cards of the models in w, with the recipe T2-A: T2-S x2, T2-M; T2-S: T2-K x2.</summary>
     Private Shared Sub Kartlar(w As String)
         VeritabaniniBosalt()
@@ -202,19 +236,23 @@ Public Class SwIslerTest
     Public Sub Urun_agacindan_model_solidworks_te_acilir()
         Dim w = Montaj("agac")
         Kartlar(w)
+        ' An extension that is neither upper nor lower case is not opened.
+        File.Move("/tmp/dradaria-t2-agac/T2M.SLDPRT", "/tmp/dradaria-t2-agac/T2M.SldPrt")
+        Sql("UPDATE stok_kart SET dosya_yol = ? WHERE stok_kod = 'T2-M';", w & "T2M.SldPrt")
         Dim acilan As New List(Of String)
         SwIle(Nothing, Sub() Ana.ÜrünAğacıGörüntülemeToolStripMenuItem.PerformClick(),
               FormIcin(Of FormUrunAgacGoruntuleme)(Sub(f)
                                                       Sec(f.DataGridView1, "T2-A", True)
                                                       Dim alt = f.TreeViewAgac.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith("T2-S "))
-                                                      For Each dugum In {alt, alt.Nodes(0)}
+                                                      For Each dugum In {alt, alt.Nodes(0), f.TreeViewAgac.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith("T2-M "))}
                                                           f.TreeViewAgac.SelectedNode = dugum
                                                           f.ResmiAçToolStripMenuItem.PerformClick()
                                                           acilan.Add(Ana.swApp.ActiveDoc.GetPathName)
                                                       Next
                                                       f.Close()
                                                   End Sub))
-        Assert.Equal({w & "T2S.SLDASM", w & "T2K.SLDPRT"}, acilan)
+        Assert.Equal({w & "T2S.SLDASM", w & "T2K.SLDPRT", w & "T2K.SLDPRT"}, acilan)
+        Assert.Equal("Dosya uzantı hatası var: SldPrt", Mesajlar.Single())
     End Sub
 
     <Fact>

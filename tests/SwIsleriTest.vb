@@ -159,7 +159,9 @@ Public Class MalzemeListesiTest
     <Fact>
     Public Sub Malzeme_listesi_her_parcanin_malzemesini_ve_yolunu_bir_kez_yazar()
         Dim k = SwIsleriTest.Montaj("malzeme")
-        Assert.Equal({"S235  -  " & k & "\TS1-P1.SLDPRT", "DC01  -  " & k & "\TS1-S1.SLDPRT", "  -  " & k & "\TS1-P2.SLDPRT"},
+        ' A lightweight instance is listed too.
+        IO.File.AppendAllText(k.Replace("\", "/") & "/TS1-M1.SLDASM", vbLf & k & "\TS1-P3.SLDPRT|lightweight")
+        Assert.Equal({"S235  -  " & k & "\TS1-P1.SLDPRT", "DC01  -  " & k & "\TS1-S1.SLDPRT", "  -  " & k & "\TS1-P2.SLDPRT", "S355  -  " & k & "\TS1-P3.SLDPRT"},
                      SwIsleriTest.TempListesi("MalzemeListesi.txt", k & "\TS1-M1.SLDASM", Sub() Ana.MalzemeAtanmamışlarListesiToolStripMenuItem.PerformClick()))
     End Sub
 
