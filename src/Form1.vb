@@ -1898,12 +1898,14 @@ Public Class Form1
 
 
         ' Kilitli olmasın, açılsın. Ama resmin öyle olmamasını sağla.
-        If dosyaKilitliMi(pdfDosyaYol) OrElse dosyaKilitliMi(pdfDosyaYol2) Then
-            ' Checked before anything is written, so a locked target (the assembly's PDF, or the
-            ' merged one that the last run opened) stops the run before any export.
-            MsgBox(If(dosyaKilitliMi(pdfDosyaYol), pdfDosyaYol, pdfDosyaYol2) & " dosyası açık veya kilitli! Kapatarak yeniden deneyin.", MsgBoxStyle.Critical, "Hata!")
-            Exit Sub
-        End If
+        ' Checked before anything is written, so a locked target (the assembly's PDF, or the
+        ' merged one that the last run opened) stops the run before any export.
+        For Each hedef As String In {pdfDosyaYol, pdfDosyaYol2}
+            If dosyaKilitliMi(hedef) Then
+                MsgBox(hedef & " dosyası açık veya kilitli! Kapatarak yeniden deneyin.", MsgBoxStyle.Critical, "Hata!")
+                Exit Sub
+            End If
+        Next
 
         ' Hataları yükleyeceğiz.
         Dim hataListesi As String = ""
