@@ -39,24 +39,23 @@ Module PgConnect
     Public Function vtAc() As Boolean
 
         Try
-            ' 0 is ConnectionState.Closed, so repeated calls reuse an already open connection. The
-            ' 1 and 0 returns convert to True and False.
-            If vtBaglanti.State = 0 Then vtBaglanti.Open()
+            ' Repeated calls reuse an already open connection.
+            If vtBaglanti.State = ConnectionState.Closed Then vtBaglanti.Open()
 
             If Form1.vtTuru = "Lokal" Then
-                Dim sqQItem As OdbcCommand
-                sqQItem = New OdbcCommand("PRAGMA foreign_keys = on;", vtBaglanti)
+                Dim pragmaKomut As OdbcCommand
+                pragmaKomut = New OdbcCommand("PRAGMA foreign_keys = on;", vtBaglanti)
                 Try
-                    sqQItem.ExecuteNonQuery()
+                    pragmaKomut.ExecuteNonQuery()
                 Catch Exc As Exception
                     Console.WriteLine("Pragma olmadı!")
                 End Try
             End If
 
-            Return 1
+            Return True
         Catch Exc As Exception
             Console.WriteLine(Exc.Message & Chr(13) & Form1.vtYolu)
-            Return 0
+            Return False
         End Try
 
 
@@ -73,20 +72,20 @@ Module PgConnect
     Public Function vtAcSanal() As Boolean
 
         Try
-            If vtBaglantiSanal.State = 0 Then vtBaglantiSanal.Open()
+            If vtBaglantiSanal.State = ConnectionState.Closed Then vtBaglantiSanal.Open()
 
-            Dim sqQItem As OdbcCommand
+            Dim pragmaKomut As OdbcCommand
 
-            sqQItem = New OdbcCommand("PRAGMA foreign_keys = on;", vtBaglantiSanal)
+            pragmaKomut = New OdbcCommand("PRAGMA foreign_keys = on;", vtBaglantiSanal)
             Try
-                sqQItem.ExecuteNonQuery()
+                pragmaKomut.ExecuteNonQuery()
             Catch Exc As Exception
                 Console.WriteLine("Pragma olmadı!")
             End Try
 
-            Return 1
+            Return True
         Catch Exc As Exception
-            Return 0
+            Return False
         End Try
 
 
@@ -327,7 +326,7 @@ Module PgConnect
     ''' </summary>
     Public Function dosyaYoluVer(gelenStokKod As String) As String()
 
-        If vtAc() = 0 Then
+        If vtAc() = False Then
             MsgBox("VT bağlantısı yok!", MsgBoxStyle.Critical, "HATA!")
             Exit Function
         End If
@@ -351,7 +350,7 @@ Module PgConnect
             End While
 
         Catch Exc As Exception
-            MsgBox(Exc.Message.ToString)
+            MsgBox(Exc.Message)
             donecek(0) = "-"
             donecek(1) = "-"
             donecek(2) = "-"
@@ -809,7 +808,7 @@ Module PgConnect
 
     Public Function stokAdVer(gelenStokKod As String) As String
 
-        If vtAc() = 0 Then
+        If vtAc() = False Then
             MsgBox("VT bağlantısı yok!", MsgBoxStyle.Critical, "HATA!")
             Return "Stok Adına ulaşılamadı!"
         End If
@@ -832,7 +831,7 @@ Module PgConnect
             End While
 
         Catch Exc As Exception
-            MsgBox(Exc.Message.ToString, MsgBoxStyle.Critical, "Hata!")
+            MsgBox(Exc.Message, MsgBoxStyle.Critical, "Hata!")
         End Try
         ' Closed after a failed read too, so the shared connection is free for the next command.
         If dtKayit IsNot Nothing Then dtKayit.Close()
@@ -849,14 +848,12 @@ Module PgConnect
     ''' </summary>
     Public Function GetData(sql As String) As DataTable
 
-        If vtAc() = 0 Then
+        If vtAc() = False Then
             MsgBox("VT bağlantısı yok!", MsgBoxStyle.Critical, "HATA!")
             Return Nothing
         End If
 
-        Dim strSQL = sql
-
-        Dim Cmd As New OdbcCommand(strSQL, vtBaglanti)
+        Dim Cmd As New OdbcCommand(sql, vtBaglanti)
         Cmd.CommandType = CommandType.Text
 
         Dim Adapter As New OdbcDataAdapter(Cmd)
