@@ -722,7 +722,7 @@ Public Class Form1
         swModelTakas.Visible = True
         swModelTakas.ViewZoomtofit2()
         Dim Hata, Uyarı As Long
-        swModelTakas.Extension.SaveAs(jpgYolu, 0, 0, Nothing, Hata, Uyarı)
+        swModelTakas.Extension.SaveAs(jpgYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, Hata, Uyarı)
 
         swModelTakas.Visible = False
 
@@ -810,9 +810,9 @@ Public Class Form1
 
                     ' The extension is compared in upper case, so .sldasm opens as an assembly too.
                     If FormGuncelle.Filename(dosyaYol).ToUpper.Contains(".SLDASM") Then
-                        swModel = swApp.OpenDoc6(dosyaYol, 2, 0 + 16, "", Errors, Warnings)
+                        swModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocASSEMBLY, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
                     Else
-                        swModel = swApp.OpenDoc6(dosyaYol, 1, 0 + 16, "", Errors, Warnings)
+                        swModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
                     End If
 
                     swApp.ActivateDoc2(dosyaYol, (Errors <> 0), Warnings)
@@ -830,7 +830,7 @@ Public Class Form1
                     swModel.Visible = True
                     swModel.ViewZoomtofit2()
 
-                    swModel.Extension.SaveAs(jpgYolu, 0, 0, Nothing, kayitHata, kayitUyari)
+                    swModel.Extension.SaveAs(jpgYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, kayitHata, kayitUyari)
 
                     ' CloseDoc is given the full path, as everywhere in this class.
                     swApp.CloseDoc(dosyaYol)
@@ -946,10 +946,10 @@ Public Class Form1
                 If sFile.Contains("~") = False Then
                     Try
                         Dim Errors As Long, Warnings As Long
-                        swModel = swApp.OpenDoc6(sFile, 3, 0 + 16, "", Errors, Warnings)
+                        swModel = swApp.OpenDoc6(sFile, swDocumentTypes_e.swDocDRAWING, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
 
                         If swModel.GetSaveFlag = True Then
-                            swModel.Save3(1, Errors, Warnings)
+                            swModel.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, Errors, Warnings)
                             sayi = sayi + 1
                         End If
 
@@ -1673,10 +1673,10 @@ Public Class Form1
             dwgAdres = dxfYolu & "\" & FormGuncelle.BaseFilename(Okuyucu.GetString(0)) & "_" & kalinlik & "MM_" & stokAdedi & "ADET_" & stokAdi & ".dxf"
 
             ' A failed export is tried once more; sonuc counts only the successful ones.
-            hataretturum = swModelTempDXF.ExportToDWG2(dwgAdres, Okuyucu.GetString(0), swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, 13, Nothing)
+            hataretturum = swModelTempDXF.ExportToDWG2(dwgAdres, Okuyucu.GetString(0), swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, SheetMetalOptions_e.ExportFlatPatternGeometry Or SheetMetalOptions_e.ExportBendLines Or SheetMetalOptions_e.IncludeSketches, Nothing)
             ' Hata olduğunda tekrar dene.
             If hataretturum = False Then
-                If swModelTempDXF.ExportToDWG2(dwgAdres, Okuyucu.GetString(0), swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, 13, Nothing) = True Then
+                If swModelTempDXF.ExportToDWG2(dwgAdres, Okuyucu.GetString(0), swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, SheetMetalOptions_e.ExportFlatPatternGeometry Or SheetMetalOptions_e.ExportBendLines Or SheetMetalOptions_e.IncludeSketches, Nothing) = True Then
                     sonuc = sonuc + 1
                 Else
                     MsgBox(dwgAdres & " oluşturulamadı!")
@@ -1784,11 +1784,11 @@ Public Class Form1
                             dwgAdres = dxfYolu & "\" & FormGuncelle.BaseFilename(swModel.GetPathName) & "_" & kalinlikMM & " MM_" & hammaddeOz & ".dxf"
 
                             ' Late bound because ExportToDWG2 belongs to PartDoc, not ModelDoc2.
-                            If CType(swModel, Object).ExportToDWG2(dwgAdres, swModel.GetPathName, swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, 13, Nothing) = True Then
+                            If CType(swModel, Object).ExportToDWG2(dwgAdres, swModel.GetPathName, swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, SheetMetalOptions_e.ExportFlatPatternGeometry Or SheetMetalOptions_e.ExportBendLines Or SheetMetalOptions_e.IncludeSketches, Nothing) = True Then
                                 sonuc = sonuc + 1
                             Else
                                 ' Hata olduğunda tekrar dene.
-                                If CType(swModel, Object).ExportToDWG2(dwgAdres, swModel.GetPathName, swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, 13, Nothing) = True Then
+                                If CType(swModel, Object).ExportToDWG2(dwgAdres, swModel.GetPathName, swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, SheetMetalOptions_e.ExportFlatPatternGeometry Or SheetMetalOptions_e.ExportBendLines Or SheetMetalOptions_e.IncludeSketches, Nothing) = True Then
                                     sonuc = sonuc + 1
                                 Else
                                     MsgBox(dwgAdres & " oluşturulamadı!")

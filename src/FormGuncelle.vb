@@ -500,7 +500,7 @@ Public Class FormGuncelle
 
         ' The model is saved before any database step, so the properties stay in the file even
         ' when the database write is refused or stopped below.
-        Form1.swModelTakas.Save3(1, 0, 0)
+        Form1.swModelTakas.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, 0, 0)
         ' VeriTabanaYaz sets cikisIptal to True to keep the form open. Every other path, including
         ' its early Exit Subs, lets the form close.
         cikisIptal = False
@@ -1343,7 +1343,7 @@ Public Class FormGuncelle
 
         Dim sonuc As Long
         Dim uyari As Long
-        Form1.swModelTakas.Extension.SaveAs(jpgDosyaYol, 0, 0, Nothing, sonuc, uyari)
+        Form1.swModelTakas.Extension.SaveAs(jpgDosyaYol, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, sonuc, uyari)
         ' Counts as success only when both the error and the warning value are 0.
         If sonuc + uyari < 1 Then
             MsgBox("Önizleme " & jpgDosyaYol & " olarak oluşturuldu.")
@@ -1425,14 +1425,13 @@ Public Class FormGuncelle
 
     End Sub
     Private Sub TextBox_keyPressSadeceSayi(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-        ' 8 is Backspace.
-        If Char.IsDigit(CType(e.KeyChar.ToString, Char)) = False And Asc(e.KeyChar) <> 8 Then
+        If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub TextBox_keyPressOndalik(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-        If Char.IsDigit(CType(e.KeyChar.ToString, Char)) = False And Asc(e.KeyChar) <> 8 And e.KeyChar.ToString <> "," Then
+        If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
             e.Handled = True
         End If
     End Sub

@@ -19,7 +19,7 @@ Public Class FormIkinciBirimGiris
 
         ' Without a connection, loading stops here, so the combo and both grids stay empty.
         If vtAc() = False Then
-            MsgBox("VT bağlantısı yok!", 16, "HATA!")
+            MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
             Exit Sub
         End If
         'ComboBoxStokBirim combosunun içerisini doldur.
@@ -41,7 +41,7 @@ Public Class FormIkinciBirimGiris
     End Sub
     Private Sub gridDoldur()
         If vtAc() = False Then
-            MsgBox("VT bağlantısı yok!", 16, "HATA!")
+            MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
             Exit Sub
         End If
         Dim strSql As String
@@ -67,7 +67,7 @@ Public Class FormIkinciBirimGiris
     End Sub
     Private Sub gridBrimDoldurProgramBaslarken()
         If vtAc() = False Then
-            MsgBox("VT bağlantısı yok!", 16, "HATA!")
+            MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
             Exit Sub
         End If
         Dim strSql As String
@@ -94,7 +94,7 @@ Public Class FormIkinciBirimGiris
     End Sub
     Private Sub gridBrimDoldur(gelenStokKod As String)
         If vtAc() = False Then
-            MsgBox("VT bağlantısı yok!", 16, "HATA!")
+            MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
             Exit Sub
         End If
         Dim strSql As String
@@ -166,7 +166,7 @@ Public Class FormIkinciBirimGiris
 
     Private Sub ButtonKaydet_Click(sender As Object, e As EventArgs) Handles ButtonKaydet.Click
         If vtAc() = False Then
-            MsgBox("VT bağlantısı yok!", 16, "HATA!")
+            MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
             Exit Sub
         End If
 
@@ -183,7 +183,7 @@ Public Class FormIkinciBirimGiris
         If ComboBoxStokBirim.SelectedItem IsNot Nothing Then
             tmpIkinciBirim = ComboBoxStokBirim.SelectedItem.ToString()
         Else
-            MsgBox("İkinci Birim mutlaka seçilmelidir!!", 16, "HATA!")
+            MsgBox("İkinci Birim mutlaka seçilmelidir!!", vbCritical, "HATA!")
             Exit Sub
         End If
 
@@ -294,7 +294,7 @@ Public Class FormIkinciBirimGiris
     Private Sub BirimiSilToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BirimiSilToolStripMenuItem.Click
         'Eğer hiçbir kayıt yoksa veya seçili kayıt yoksa kullanıcıyı uyar.
         If DataGridViewBirim.SelectedRows.Count < 1 Or DataGridViewBirim.RowCount < 1 Then
-            MsgBox("Silinecek kayıt bulunamadı!!", 16, "Silme Hatası")
+            MsgBox("Silinecek kayıt bulunamadı!!", vbCritical, "Silme Hatası")
             Exit Sub
         End If
 
@@ -308,7 +308,7 @@ Public Class FormIkinciBirimGiris
             Exit Sub
         End If
         If vtAc() = False Then
-            MsgBox("VT bağlantısı yok!", 16, "HATA!")
+            MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")
             Exit Sub
         End If
         Dim strSql As String
@@ -378,7 +378,7 @@ Public Class FormIkinciBirimGiris
         If IO.File.Exists("IkinciBirimYardim.pdf") = True Then
             System.Diagnostics.Process.Start("IkinciBirimYardim.pdf")
         Else
-            MsgBox("İlgili yardım dosyası program klasörü içerisinde bulunamdı!", 16, "Hata!")
+            MsgBox("İlgili yardım dosyası program klasörü içerisinde bulunamdı!", vbCritical, "Hata!")
         End If
     End Sub
 End Class
