@@ -112,11 +112,11 @@ Public Class Form1
         Dim swComp As Component2 = Nothing
         Dim selCount As Long
 
-        Dim Modal As ModelDoc2
+        Dim swModel As ModelDoc2
 
         Try
-            Modal = swApp.ActiveDoc
-            swSelMgr = Modal.SelectionManager
+            swModel = swApp.ActiveDoc
+            swSelMgr = swModel.SelectionManager
         Catch
             MsgBox("SolidWorks açık değil veya açık bir dosya yok!")
             Exit Sub
@@ -140,7 +140,7 @@ Public Class Form1
         End Try
 
         ' ModelDoc2.GetType returns the SolidWorks document type, not the .NET type.
-        Select Case Modal.GetType
+        Select Case swModel.GetType
 
             Case swDocumentTypes_e.swDocASSEMBLY
                 Try
@@ -154,14 +154,14 @@ Public Class Form1
                             Exit Sub
                         End If
                     Else
-                        swModelTakas = Modal
+                        swModelTakas = swModel
                     End If
                 Catch
-                    swModelTakas = Modal
+                    swModelTakas = swModel
                 End Try
 
             Case swDocumentTypes_e.swDocPART
-                swModelTakas = Modal
+                swModelTakas = swModel
 
             Case swDocumentTypes_e.swDocDRAWING
                 MsgBox("Çizim'de özellikler değiştirilemez! Lütfen kaynak parça veya montajı açınız! ")
@@ -286,19 +286,19 @@ Public Class Form1
     Private Sub BOMListesiniAktarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BOMListesiniAktarToolStripMenuItem.Click
 
         ' BOM işlemi, işlemleri belirler
-        Dim moPart As Feature
+        Dim swTopFeature As Feature
         ' Walks only top-level features: BOM tables sit under the TableFolder feature, and every
         ' BomFeat found there is transferred.
-        moPart = swApp.ActiveDoc.FirstFeature
+        swTopFeature = swApp.ActiveDoc.FirstFeature
         Dim swFeature As Feature
         Dim swBomFeat As BomFeature
         Dim bomFound As Boolean = False
         ' Reset so that a failed or empty transfer does not reuse the result of an earlier run.
         takasBasariliAktarildi = False
 
-        While Not moPart Is Nothing
-            If moPart.GetTypeName2 = "TableFolder" Then
-                swFeature = moPart.GetFirstSubFeature()
+        While Not swTopFeature Is Nothing
+            If swTopFeature.GetTypeName2 = "TableFolder" Then
+                swFeature = swTopFeature.GetFirstSubFeature()
                 While Not swFeature Is Nothing
                     If swFeature.GetTypeName2 = "BomFeat" Then
                         swBomFeat = swFeature.GetSpecificFeature2
@@ -308,7 +308,7 @@ Public Class Form1
                     swFeature = swFeature.GetNextFeature
                 End While
             End If
-            moPart = moPart.GetNextFeature
+            swTopFeature = swTopFeature.GetNextFeature
         End While
 
         If Not bomFound Then
@@ -636,7 +636,7 @@ Public Class Form1
 
         Dim swModel As ModelDoc2
         Dim swCustPropMgr As CustomPropertyManager
-        Dim stokAdet As String
+        Dim stokKod As String
         Dim anaStok, seviye As String
         Dim kademe, quant As Integer
 
@@ -670,7 +670,7 @@ Public Class Form1
             ' Column positions come from the BOM template: 0 is the item number, 1 the stock code
             ' and 3 the quantity. Row 0 is the header, so reading starts at 1.
             seviye = swTableAnn.Text(i, 0)
-            stokAdet = swTableAnn.Text(i, 1).Trim()
+            stokKod = swTableAnn.Text(i, 1).Trim()
 
             Try
                 ' Convert.ToInt16 throws on empty or non-numeric text and on values above 32767.
@@ -693,7 +693,7 @@ Public Class Form1
                 Komut2.Parameters.AddWithValue("ana_stok", anaStok)
                 Komut2.Parameters.AddWithValue("seviye", seviye)
                 Komut2.Parameters.AddWithValue("kademe", kademe)
-                Komut2.Parameters.AddWithValue("stok_kod", stokAdet)
+                Komut2.Parameters.AddWithValue("stok_kod", stokKod)
                 Komut2.Parameters.AddWithValue("stok_adet", quant)
                 Try
                     Komut2.ExecuteNonQuery()
@@ -1205,13 +1205,13 @@ Public Class Form1
         Dim jpgDosyaYolu As String
         Dim dosyaYol As String
 
-        Dim sdad As Long, sdadOut As Long
+        Dim Errors As Long, Warnings As Long
 
         jpgDosyaYolu = jpgYolu & "\" & FormGuncelle.BaseFilename(swAktifMontaj.GetPathName) & ".jpg"
         ' The same named view is set before zoom-to-fit so every preview has the same orientation.
         swAktifMontaj.ShowNamedView2("*Isometric", 7)
         swAktifMontaj.ViewZoomtofit2()
-        swAktifMontaj.Extension.SaveAs(jpgDosyaYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, sdad, sdadOut)
+        swAktifMontaj.Extension.SaveAs(jpgDosyaYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, Errors, Warnings)
 
 
         For Each row As DataRow In Table1.Rows
@@ -1224,15 +1224,15 @@ Public Class Form1
                 ' extensions match.
                 Select Case FormGuncelle.BaseFilenameExtension(dosyaYol)
                     Case "SLDPRT"
-                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", sdad, sdadOut)
+                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
                     Case "sldprt"
                         ' Küçük harfl için kopyaladım. :(
-                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", sdad, sdadOut)
+                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
                     Case "SLDASM"
-                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocASSEMBLY, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", sdad, sdadOut)
+                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocASSEMBLY, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
                     Case "sldasm"
                         ' Küçük harfl için kopyaladım. :(
-                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocASSEMBLY, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", sdad, sdadOut)
+                        swTempModel = swApp.OpenDoc6(dosyaYol, swDocumentTypes_e.swDocASSEMBLY, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
                     Case Else
                         ' Nothing was opened for this file, so no preview is saved for it.
                         MsgBox("Dosya uzantı hatası var: " & FormGuncelle.BaseFilenameExtension(dosyaYol))
@@ -1243,10 +1243,10 @@ Public Class Form1
                 swTempModel.ShowNamedView2("*Isometric", 7)
                 swTempModel.ViewZoomtofit2()
 
-                swTempModel.Extension.SaveAs(jpgDosyaYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, sdad, sdadOut)
+                swTempModel.Extension.SaveAs(jpgDosyaYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, Errors, Warnings)
 
                 ' Any error or warning is reported, but the file still counts in sonucKayit.
-                If (sdad + sdadOut) >= 1 Then
+                If (Errors + Warnings) >= 1 Then
                     MsgBox("Hata! Önizleme Oluşturulamadı!")
                 End If
 
@@ -1567,7 +1567,7 @@ Public Class Form1
 
         Dim dwgAdres As String
         Dim stokAdi As String
-        Dim ok1, ok2 As Long
+        Dim Errors, Warnings As Long
 
         Dim myCopyMatrix As Object = New Double() {0, 0, 0, 1, 0, 0, 0, 1, 0, 0, 0, 1}
 
@@ -1661,7 +1661,7 @@ Public Class Form1
             stokAdedi = Okuyucu.GetDouble(1)
             kalinlik = Okuyucu.GetDouble(2)
 
-            swModelTempDXF = swApp.OpenDoc6(Okuyucu.GetString(0), swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", ok1, ok2)
+            swModelTempDXF = swApp.OpenDoc6(Okuyucu.GetString(0), swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
             ' Cast to Object for late binding, since Extension is not on the PartDoc interface.
             CType(CType(swModelTempDXF, Object).Extension.CustomPropertyManager(""), CustomPropertyManager).Get2("HammaddeAd", hammaddeAdi, hammaddeOz)
             stokAdi = hammaddeOz
@@ -1915,24 +1915,24 @@ Public Class Form1
         ' assembly's name.
         Dim resimDosyaYol As String = System.IO.Path.ChangeExtension(swAktifMontaj.GetPathName, "SLDDRW")
         Dim swResimDosya As ModelDoc2
-        Dim sdad As Long, sdadOut As Long
+        Dim Errors As Long, Warnings As Long
         Dim swExportPDFData As ExportPdfData
 
         swExportPDFData = swApp.GetExportFileData(swExportDataFileType_e.swExportPdfData)
         swExportPDFData.ViewPdfAfterSaving = False
 
         Try
-            swResimDosya = swApp.OpenDoc6(resimDosyaYol, swDocumentTypes_e.swDocDRAWING, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", sdad, sdadOut)
+            swResimDosya = swApp.OpenDoc6(resimDosyaYol, swDocumentTypes_e.swDocDRAWING, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
             Console.WriteLine("Açılan resim: " & resimDosyaYol)
             If Not swResimDosya Is Nothing Then
 
                 ' A drawing that comes up modified is saved before export, so the file and its PDF
                 ' match.
                 If swResimDosya.GetSaveFlag = True Then
-                    swResimDosya.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, sdad, sdadOut)
+                    swResimDosya.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, Errors, Warnings)
                 End If
 
-                swResimDosya.Extension.SaveAs(pdfDosyaYol, swSaveAsVersion_e.swSaveAsCurrentVersion, swSaveAsOptions_e.swSaveAsOptions_Silent, swExportPDFData, sdad, sdadOut)
+                swResimDosya.Extension.SaveAs(pdfDosyaYol, swSaveAsVersion_e.swSaveAsCurrentVersion, swSaveAsOptions_e.swSaveAsOptions_Silent, swExportPDFData, Errors, Warnings)
 
                 ' dosya yolu gönderimi yap HİÇBİR ZAMAN PARÇA ADI DEĞİL.
                 swApp.CloseDoc(swResimDosya.GetPathName)
@@ -2013,12 +2013,12 @@ Public Class Form1
             Else
                 ' Dosya var, pdf al, ekle.
                 Try
-                    swResimDosya = swApp.OpenDoc6(toplamDosyaYolu, swDocumentTypes_e.swDocDRAWING, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", sdad, sdadOut)
+                    swResimDosya = swApp.OpenDoc6(toplamDosyaYolu, swDocumentTypes_e.swDocDRAWING, swOpenDocOptions_e.swOpenDocOptions_LoadModel, "", Errors, Warnings)
                     If swResimDosya.GetSaveFlag = True Then
-                        swResimDosya.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, sdad, sdadOut)
+                        swResimDosya.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, Errors, Warnings)
                     End If
 
-                    sonucYazar = swResimDosya.Extension.SaveAs(pdfYolu & "\" & dosyaIsmi & ".pdf", swSaveAsVersion_e.swSaveAsCurrentVersion, swSaveAsOptions_e.swSaveAsOptions_Silent, swExportPDFData, sdad, sdadOut)
+                    sonucYazar = swResimDosya.Extension.SaveAs(pdfYolu & "\" & dosyaIsmi & ".pdf", swSaveAsVersion_e.swSaveAsCurrentVersion, swSaveAsOptions_e.swSaveAsOptions_Silent, swExportPDFData, Errors, Warnings)
 
                     If sonucYazar Then pdfDosyaListesi.Add(toplamDosyaYolu)
                     swApp.CloseDoc(toplamDosyaYolu)

@@ -73,7 +73,7 @@ Partial Class FormGuncelle
         Me.Label15 = New System.Windows.Forms.Label()
         Me.TBHammaddeMiktar = New System.Windows.Forms.TextBox()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.TestToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EniAlToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BoyuAlToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.KalınlığıAlToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AğırlığıAlToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -101,7 +101,7 @@ Partial Class FormGuncelle
         Me.Label21 = New System.Windows.Forms.Label()
         Me.DataGridOperasyon = New System.Windows.Forms.DataGridView()
         Me.ContextMenuStrip4 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.SaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SatırıSilToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ButtonUrunAgacGoruntule = New System.Windows.Forms.Button()
         Me.TBEnFark = New System.Windows.Forms.TextBox()
         Me.TBBoyFark = New System.Windows.Forms.TextBox()
@@ -534,15 +534,15 @@ Partial Class FormGuncelle
         'ContextMenuStrip1
         '
         Me.ContextMenuStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TestToolStripMenuItem, Me.BoyuAlToolStripMenuItem, Me.KalınlığıAlToolStripMenuItem, Me.AğırlığıAlToolStripMenuItem, Me.EnXBoyAlToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EniAlToolStripMenuItem, Me.BoyuAlToolStripMenuItem, Me.KalınlığıAlToolStripMenuItem, Me.AğırlığıAlToolStripMenuItem, Me.EnXBoyAlToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(152, 114)
         '
-        'TestToolStripMenuItem
+        'EniAlToolStripMenuItem
         '
-        Me.TestToolStripMenuItem.Name = "TestToolStripMenuItem"
-        Me.TestToolStripMenuItem.Size = New System.Drawing.Size(151, 22)
-        Me.TestToolStripMenuItem.Text = "Eni Al"
+        Me.EniAlToolStripMenuItem.Name = "EniAlToolStripMenuItem"
+        Me.EniAlToolStripMenuItem.Size = New System.Drawing.Size(151, 22)
+        Me.EniAlToolStripMenuItem.Text = "Eni Al"
         '
         'BoyuAlToolStripMenuItem
         '
@@ -793,15 +793,15 @@ Partial Class FormGuncelle
         '
         'ContextMenuStrip4
         '
-        Me.ContextMenuStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaToolStripMenuItem})
+        Me.ContextMenuStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SatırıSilToolStripMenuItem})
         Me.ContextMenuStrip4.Name = "ContextMenuStrip4"
         Me.ContextMenuStrip4.Size = New System.Drawing.Size(116, 26)
         '
-        'SaToolStripMenuItem
+        'SatırıSilToolStripMenuItem
         '
-        Me.SaToolStripMenuItem.Name = "SaToolStripMenuItem"
-        Me.SaToolStripMenuItem.Size = New System.Drawing.Size(115, 22)
-        Me.SaToolStripMenuItem.Text = "Satırı Sil"
+        Me.SatırıSilToolStripMenuItem.Name = "SatırıSilToolStripMenuItem"
+        Me.SatırıSilToolStripMenuItem.Size = New System.Drawing.Size(115, 22)
+        Me.SatırıSilToolStripMenuItem.Text = "Satırı Sil"
         '
         'ButtonUrunAgacGoruntule
         '
@@ -980,7 +980,7 @@ Partial Class FormGuncelle
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents TBHammaddeMiktar As System.Windows.Forms.TextBox
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents TestToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EniAlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BoyuAlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents KalınlığıAlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AğırlığıAlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -1012,7 +1012,7 @@ Partial Class FormGuncelle
     Friend WithEvents TextBoxOperasyonAciklama As System.Windows.Forms.TextBox
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents ContextMenuStrip4 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents SaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SatırıSilToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ButtonHammaddeBilgiSil As System.Windows.Forms.Button
     Friend WithEvents ContextMenuStripBoy As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents EnİleYerDeğiştirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -25,7 +25,7 @@ Public Class FormGuncelle
     ''' </summary>
     Private agirlikKg As String = ""
     Public stokKod As String
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BtnIptal.Click
+    Private Sub BtnIptal_Click(sender As Object, e As EventArgs) Handles BtnIptal.Click
         ' Stops the warning blink. Closing without Kaydet writes nothing to the model or the
         ' database.
         Timer1.Enabled = False
@@ -145,7 +145,7 @@ Public Class FormGuncelle
             Next
         End If
 
-        Dim swUserPreferenceThumbnailSize As SolidWorks.Interop.sldworks.UserUnit = Form1.swModelTakas.GetUserUnit(SolidWorks.Interop.swconst.swUnitSystem_e.swUnitSystem_CGS)
+        Dim swUserUnit As SolidWorks.Interop.sldworks.UserUnit = Form1.swModelTakas.GetUserUnit(SolidWorks.Interop.swconst.swUnitSystem_e.swUnitSystem_CGS)
         Console.WriteLine(Form1.swModelTakas.Extension.GetUserPreferenceInteger(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swBlindFeatureDirection, 0))
         Dim valueMassProp As Object
         Dim statusMassProp As Integer
@@ -1140,7 +1140,7 @@ Public Class FormGuncelle
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TBHammaddeMiktar.KeyPress
+    Private Sub TBHammaddeMiktar_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TBHammaddeMiktar.KeyPress
         If e.KeyChar <> ControlChars.Back Then
             If Not (Char.IsNumber(e.KeyChar) Or e.KeyChar = ",") Then
                 e.Handled = True
@@ -1152,7 +1152,7 @@ Public Class FormGuncelle
     ''' Decimal conversion uses the current culture, so dots written by Str are turned into commas
     ''' first. En 1000 with EnFark 5 gives 1005.
     ''' </summary>
-    Private Sub TestToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TestToolStripMenuItem.Click
+    Private Sub TestToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EniAlToolStripMenuItem.Click
         TBHammaddeMiktar.Text = Convert.ToDecimal(TBEn.Text.Replace(".", ",")) + Convert.ToDecimal(TBEnFark.Text.Replace(".", ","))
     End Sub
 
@@ -1172,11 +1172,11 @@ Public Class FormGuncelle
     ''' (2000 + 10) = 2,020,050.
     ''' </summary>
     Private Sub EnXBoyAlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnXBoyAlToolStripMenuItem.Click
-        Dim bir As Double = Convert.ToDecimal(TBEn.Text.Replace(".", ","))
-        Dim iki As Double = Convert.ToDecimal(TBBoy.Text.Replace(".", ","))
+        Dim en As Double = Convert.ToDecimal(TBEn.Text.Replace(".", ","))
+        Dim boy As Double = Convert.ToDecimal(TBBoy.Text.Replace(".", ","))
         Dim aEn As Double = Convert.ToDecimal(TBEnFark.Text.Replace(".", ","))
         Dim aBoy As Double = Convert.ToDecimal(TBBoyFark.Text.Replace(".", ","))
-        Dim yeni As Double = (bir + aEn) * (iki + aBoy)
+        Dim yeni As Double = (en + aEn) * (boy + aBoy)
 
         TBHammaddeMiktar.Text = Str(Math.Round(yeni, 2)).Trim
     End Sub
@@ -1459,7 +1459,7 @@ Public Class FormGuncelle
         End If
     End Sub
 
-    Private Sub SaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaToolStripMenuItem.Click
+    Private Sub SaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SatırıSilToolStripMenuItem.Click
         ' The new-row placeholder cannot be removed, so it is skipped.
         If DataGridOperasyon.Rows(operasyonSiraNo).IsNewRow = False Then DataGridOperasyon.Rows.RemoveAt(operasyonSiraNo)
     End Sub

@@ -7,19 +7,19 @@ Public Class FormIhtiyacListesi
 
     Private Sub FormIhtiyacListesi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim screenWidth As Integer
-        Dim screenHeight As Integer
+        Dim x As Integer
+        Dim y As Integer
 
         Dim activeScreen As Screen
         activeScreen = Screen.FromPoint(Me.Location)
 
         ' Puts the form in the bottom-right corner of the working area. For example, a 1920x1040
         ' area and an 800x450 form give the point (1120, 590).
-        screenWidth = activeScreen.WorkingArea.Right - Me.Width
-        screenHeight = activeScreen.WorkingArea.Bottom - Me.Height
+        x = activeScreen.WorkingArea.Right - Me.Width
+        y = activeScreen.WorkingArea.Bottom - Me.Height
 
         Me.StartPosition = FormStartPosition.Manual
-        Me.Location = New Point(screenWidth, screenHeight)
+        Me.Location = New Point(x, y)
 
         If Not PgConnect.vtAc() Then
             MsgBox("VT bağlantısı yok!", vbCritical, "HATA!")

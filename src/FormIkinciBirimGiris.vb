@@ -130,7 +130,6 @@ Public Class FormIkinciBirimGiris
             ' For a new unit the base unit comes from the stock row; when editing it comes from
             ' the unit row. The combo is not cleared, so the last chosen unit stays selected.
             TextBoxStokBirim.Text = DataGridViewStok.SelectedRows(0).Cells("stok_birim").Value.ToString()
-            Dim tmpStokKod As String = DataGridViewStok.SelectedRows(0).Cells("stok_kod").Value.ToString()
 
             ekraniKilitle()
         End If
@@ -171,9 +170,8 @@ Public Class FormIkinciBirimGiris
         End If
 
         Dim strSql As String
-        Dim tmpStokBirim As String
         Dim tmpStokKod As String = DataGridViewStok.SelectedRows(0).Cells("stok_kod").Value.ToString()
-        Dim tmpStoBirim As String = TextBoxStokBirim.Text
+        Dim tmpStokBirim As String = TextBoxStokBirim.Text
         Dim tmpIkinciBirim As String
         ' The designer limits the factor to 0–100000 with 10 decimals. The form reads "second unit
         ' X factor = stock unit", so a factor of 12 means one second unit equals 12 stock units.
@@ -207,7 +205,7 @@ Public Class FormIkinciBirimGiris
         ' stok_kod, stok_birim, ikinci_birim, katsayi.
         Dim vtKomut As New OdbcCommand(strSql, vtBaglanti)
         vtKomut.Parameters.AddWithValue("@stok_kod", tmpStokKod)
-        vtKomut.Parameters.AddWithValue("@stok_birim", tmpStoBirim)
+        vtKomut.Parameters.AddWithValue("@stok_birim", tmpStokBirim)
         vtKomut.Parameters.AddWithValue("@ikinci_birim", tmpIkinciBirim)
         vtKomut.Parameters.AddWithValue("@katsayi", vtSayi(tmpKatsayi))
 

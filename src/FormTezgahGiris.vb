@@ -8,12 +8,12 @@ Public Class FormTezgahGiris
 
         'Formun sağ alt köşeye konumlandırılması. 
         'Formun yüksekliği ve genişliği ekrandan büyükse 0,0 sol üst köşe
-        Dim tarayici As Screen = Screen.FromPoint(Me.Location)
+        Dim ekran As Screen = Screen.FromPoint(Me.Location)
 
         ' Places the form at the bottom-right of the working area. For example, a 1920×1040 area
         ' and a 967×642 form give (953, 398); a form larger than the area goes to its top left.
-        Dim soluzaklik As Integer = Math.Max(tarayici.WorkingArea.Left, tarayici.WorkingArea.Right - Me.Width)
-        Dim usteuzaklik As Integer = Math.Max(tarayici.WorkingArea.Top, tarayici.WorkingArea.Bottom - Me.Height)
+        Dim soluzaklik As Integer = Math.Max(ekran.WorkingArea.Left, ekran.WorkingArea.Right - Me.Width)
+        Dim usteuzaklik As Integer = Math.Max(ekran.WorkingArea.Top, ekran.WorkingArea.Bottom - Me.Height)
 
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = New Point(soluzaklik, usteuzaklik)

@@ -23,12 +23,12 @@ Public Class FormUrunAgacGoruntuleme
         Dim myScreen As Screen = Screen.FromPoint(Me.Location)
         ' Bottom right of the screen's working area. For example, a 1920x1040 working area at the
         ' origin and a 943x642 form give (977, 398).
-        Dim LWidth = myScreen.WorkingArea.Right - Me.Width
-        Dim LHeight = myScreen.WorkingArea.Bottom - Me.Height
+        Dim x = myScreen.WorkingArea.Right - Me.Width
+        Dim y = myScreen.WorkingArea.Bottom - Me.Height
         ' Manual is needed here, otherwise the start position would override the Location set
         ' below.
         StartPosition = FormStartPosition.Manual
-        Location = New Point(LWidth, LHeight)
+        Location = New Point(x, y)
 
         ' VT aç
         If Not vtAc() Then

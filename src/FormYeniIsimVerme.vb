@@ -59,7 +59,7 @@ Public Class FormYeniIsimVerme
 
     End Sub
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Console.WriteLine("Sayaç kademe: " & NumericKademe.Value)
 
         If TBProjeKodu.Text = "" Or TBBaslangicSn.Text = "" Then

@@ -296,7 +296,7 @@ mass=7.25
             Sub(f)
                 olc(f)
                 f.TBEnFark.Text = "5" : f.TBBoyFark.Text = "10" : f.TBKalinlikFark.Text = "1"
-                olculer.Add(String.Join(" ", {f.TestToolStripMenuItem, f.BoyuAlToolStripMenuItem, f.KalınlığıAlToolStripMenuItem, f.EnXBoyAlToolStripMenuItem}.Select(
+                olculer.Add(String.Join(" ", {f.EniAlToolStripMenuItem, f.BoyuAlToolStripMenuItem, f.KalınlığıAlToolStripMenuItem, f.EnXBoyAlToolStripMenuItem}.Select(
                     Function(m)
                         m.PerformClick()
                         Return f.TBHammaddeMiktar.Text
