@@ -96,7 +96,7 @@ Public Class Form1
         Table1 = New DataTable
 
         Dim Col1 = New DataColumn("ResimYol")
-        Col1.DataType = Type.GetType("System.String")
+        Col1.DataType = GetType(String)
         Col1.Unique = True
         Table1.Columns.Add(Col1)
 
@@ -1603,12 +1603,12 @@ Public Class Form1
             Try
                 swComp = CType(myChildren(k), SolidWorks.Interop.sldworks.Component2)
                 ' Assemblies have no bodies of their own and are skipped, whatever the case of the extension.
-                If FormGuncelle.Filename(swComp.GetPathName.ToString).ToUpper.Contains(".SLDASM") Then Continue For ' Montajda Body çıkmıyor.
+                If FormGuncelle.Filename(swComp.GetPathName).ToUpper.Contains(".SLDASM") Then Continue For ' Montajda Body çıkmıyor.
 
                 ' Çok sorunlu burası bir takım processlere bile geçmiyor bu işlem.
                 swBody2 = CType(CType(swComp.GetBodies3(swBodyType_e.swSolidBody, bodyObj), System.Array).GetValue(0), SolidWorks.Interop.sldworks.IBody2)
             Catch ex As Exception
-                MsgBox(ex.ToString & swComp.GetPathName.ToString)
+                MsgBox(ex.ToString & swComp.GetPathName)
                 ' A component without a readable body (a suppressed part, say) is not tested with
                 ' the body of the one before it.
                 Continue For
@@ -1636,7 +1636,7 @@ Public Class Form1
                 ' thickness from the first insert is kept.
                 Komut.CommandText = "INSERT INTO sac_listesi(resim_ad, stok_adet, kalinlik) VALUES(?, 1, ?)  ON CONFLICT(resim_ad) DO UPDATE SET stok_adet=stok_adet+1 ;"
                 Komut.Parameters.Clear()
-                Komut.Parameters.AddWithValue("resim_ad", swComp.GetPathName.ToString)
+                Komut.Parameters.AddWithValue("resim_ad", swComp.GetPathName)
                 Komut.Parameters.AddWithValue("kalinlik", kalinlikMM)
                 Komut.ExecuteNonQuery()
             End If

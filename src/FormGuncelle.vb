@@ -52,8 +52,7 @@ Public Class FormGuncelle
         Dim table As DataTable
         If vtAc() = False Then MsgBox("VT bağlantısı yok!", vbCritical, "HATA!") : Return table
 
-        Dim query As String = sql
-        Dim command As New OdbcCommand(query, vtBaglanti)
+        Dim command As New OdbcCommand(sql, vtBaglanti)
         command.CommandType = CommandType.Text
         For Each parametre As Object In parametreler
             command.Parameters.AddWithValue("?", parametre)
@@ -141,7 +140,7 @@ Public Class FormGuncelle
             Dim cizenizim As String() = Form1.cizerler.Split(",")
             CBCizen.Items.Clear()
             For i As Integer = 0 To cizenizim.Length - 1
-                CBCizen.Items.Add(cizenizim.GetValue(i).trim)
+                CBCizen.Items.Add(cizenizim(i).Trim)
             Next
         End If
 
@@ -1228,7 +1227,7 @@ Public Class FormGuncelle
     ''' </summary>
     Private Sub TBEn_Validated(sender As Object, e As EventArgs) Handles TBEn.Validated
         Try
-            If Convert.ToDouble(Convert.ToDecimal((TBEn.Text))) = 0 Then TBEn.Text = "0"
+            If Convert.ToDecimal(TBEn.Text) = 0 Then TBEn.Text = "0"
         Catch
 
             TBEn.Text = "0"
@@ -1238,7 +1237,7 @@ Public Class FormGuncelle
 
     Private Sub TBBoy_Validated(sender As Object, e As EventArgs) Handles TBBoy.Validated
         Try
-            If Convert.ToDouble(Convert.ToDecimal((TBBoy.Text))) = 0 Then TBBoy.Text = "0"
+            If Convert.ToDecimal(TBBoy.Text) = 0 Then TBBoy.Text = "0"
         Catch
 
             TBBoy.Text = "0"
@@ -1247,7 +1246,7 @@ Public Class FormGuncelle
 
     Private Sub TBKalinlik_Validated(sender As Object, e As EventArgs) Handles TBKalinlik.Validated
         Try
-            If Convert.ToDouble(Convert.ToDecimal((TBKalinlik.Text))) = 0 Then TBKalinlik.Text = "0"
+            If Convert.ToDecimal(TBKalinlik.Text) = 0 Then TBKalinlik.Text = "0"
         Catch
 
             TBKalinlik.Text = "0"
@@ -1256,7 +1255,7 @@ Public Class FormGuncelle
 
     Private Sub TBHammaddeMiktar_Validated(sender As Object, e As EventArgs) Handles TBHammaddeMiktar.Validated
         Try
-            If Convert.ToDouble(Convert.ToDecimal((TBHammaddeMiktar.Text))) = 0 Then TBHammaddeMiktar.Text = "0"
+            If Convert.ToDecimal(TBHammaddeMiktar.Text) = 0 Then TBHammaddeMiktar.Text = "0"
         Catch
 
             TBHammaddeMiktar.Text = "0"
@@ -1544,7 +1543,7 @@ Public Class FormGuncelle
 
     Private Sub TBEnFark_Validated(sender As Object, e As EventArgs) Handles TBEnFark.Validated
         Try
-            If Convert.ToDouble(Convert.ToDecimal((TBEnFark.Text))) = 0 Then TBEnFark.Text = "0"
+            If Convert.ToDecimal(TBEnFark.Text) = 0 Then TBEnFark.Text = "0"
         Catch
 
             TBEnFark.Text = "0"
@@ -1553,7 +1552,7 @@ Public Class FormGuncelle
 
     Private Sub TBBoyFark_Validated(sender As Object, e As EventArgs) Handles TBBoyFark.Validated
         Try
-            If Convert.ToDouble(Convert.ToDecimal((TBBoyFark.Text))) = 0 Then TBBoyFark.Text = "0"
+            If Convert.ToDecimal(TBBoyFark.Text) = 0 Then TBBoyFark.Text = "0"
         Catch
 
             TBBoyFark.Text = "0"
@@ -1561,7 +1560,7 @@ Public Class FormGuncelle
     End Sub
     Private Sub TBKalinlikFark_Validated(sender As Object, e As EventArgs) Handles TBKalinlikFark.Validated
         Try
-            If Convert.ToDouble(Convert.ToDecimal((TBKalinlikFark.Text))) = 0 Then TBKalinlikFark.Text = "0"
+            If Convert.ToDecimal(TBKalinlikFark.Text) = 0 Then TBKalinlikFark.Text = "0"
         Catch
 
             TBKalinlikFark.Text = "0"
