@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Public Class FormSAPKontrol
     Private Sub FormSAPKontrol_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Puts the window against the lower-right corner of the screen's working area, which

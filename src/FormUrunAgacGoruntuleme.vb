@@ -492,7 +492,7 @@ Public Class FormUrunAgacGoruntuleme
         SqlCmd.CommandText = "SELECT stok_kod, recete_birim, recete_miktar 
                                         FROM recete_detay
                                         WHERE recete_kod = ?;"
-        ' The parameter added at 688 is still bound, so this reads the root recipe.
+        ' The parameter added above is still bound, so this reads the root recipe.
         Dim DrMyreader As OdbcDataReader = SqlCmd.ExecuteReader
         Dim gelenStokKod As String
         If DrMyreader.HasRows Then

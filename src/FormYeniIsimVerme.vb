@@ -372,7 +372,7 @@ Public Class FormYeniIsimVerme
         ' Cleared so a second run does not try the same deletions again.
         silinecekParcalar.Clear()
 
-        MsgBox("İşlem tamamlandı.", MsgBoxStyle.Information, "İşlem tam" & "am :)")
+        MsgBox("İşlem tamamlandı.", MsgBoxStyle.Information, "İşlem tamam :)")
 
     End Sub
 

@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports dradaRia.Tests.TdbOrnek
 
-''' <summary>Jobs 16, 17, 18, 21 and 22 of the main menu, and a job on the Lokal (SQLite) setting.</summary>
+''' <summary>Ayarlar, Çıkış, Resim Arama, Hakkında and Yardım of the main menu, and a job on the Lokal (SQLite) setting.</summary>
 Public Class MenuIsleriTest
 
     Private Shared ReadOnly OrnekIni As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dradaRiaOrnek.ini")

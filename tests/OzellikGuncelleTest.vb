@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Job 1, Özellik Güncelle: Form1.Button1 on the model selected in SolidWorks opens FormGuncelle.
+''' Özellik Güncelle: Form1.Button1 on the model selected in SolidWorks opens FormGuncelle.
 ''' The models: the plain part GNC-P1, twice in the sub-assembly GNC-A2 and once more in GNC-A1, and
 ''' the sheet-metal part GNC-S1 in GNC-A1. FormGuncelle is worked under the Turkish culture its users
 ''' have, whose decimal mark (",") its conversions are written for.

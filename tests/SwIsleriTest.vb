@@ -150,9 +150,9 @@ material=S355",
 End Class
 
 ''' <summary>
-''' Job 13, Malzeme Atanmamışlar Listesi, on SwIsleriTest's models. Mono refuses to open the list it
-''' writes (README), so the job ends before it empties Form1's Table1, which jobs 8 and 11 read too: it
-''' runs in a test host of its own.
+''' Malzeme Atanmamışlar Listesi, on SwIsleriTest's models. Mono refuses to open the list it
+''' writes (README), so the job ends before it empties Form1's Table1, which the preview and PDF jobs
+''' read too: it runs in a test host of its own.
 ''' </summary>
 Public Class MalzemeListesiTest
 

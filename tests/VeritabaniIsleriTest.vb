@@ -96,7 +96,7 @@ Friend NotInheritable Class TdbOrnek
 
 End Class
 
-''' <summary>Jobs 2 to 7: the product tree, the requirement list and the record forms on PostgreSQL.</summary>
+''' <summary>The product tree, the requirement list and the record forms on PostgreSQL.</summary>
 Public Class VeritabaniIsleriTest
 
     Private Shared Function Dugum(n As TreeNodeCollection, kod As String) As TreeNode

@@ -1,5 +1,4 @@
-' Stand-in for SolidWorks: part, assembly and drawing documents kept as plain UTF-8 text files (see
-' solidworks-standin.md), with their extension, custom properties, selection and the files SaveAs writes.
+' Stand-in for SolidWorks: part, assembly and drawing documents kept as plain UTF-8 text files, with their extension, custom properties, selection and the files SaveAs writes.
 Imports System.Drawing
 Imports System.Globalization
 Imports System.IO

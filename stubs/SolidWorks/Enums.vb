@@ -1,5 +1,5 @@
-' Stand-in for SolidWorks: the swconst enum values the program uses (numbers as solidworks-api.md names them;
-' where it names none, the values are only distinct).
+' Stand-in for SolidWorks: the swconst enum values the program uses (SolidWorks' own numbers where the program
+' passes or compares a number; elsewhere the values are only distinct).
 Namespace SolidWorks.Interop.swconst
 
     Public Enum swBodyType_e
