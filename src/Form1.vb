@@ -1649,7 +1649,7 @@ Public Class Form1
         Komut.Parameters.Clear()
         Dim Okuyucu As Odbc.OdbcDataReader = Komut.ExecuteReader()
 
-        Dim hataretturum As Boolean
+        Dim dxfYazildi As Boolean
         Dim hammaddeAdi, hammaddeOz As String
         hammaddeAdi = ""
         hammaddeOz = ""
@@ -1673,9 +1673,9 @@ Public Class Form1
             dwgAdres = dxfYolu & "\" & FormGuncelle.BaseFilename(Okuyucu.GetString(0)) & "_" & kalinlik & "MM_" & stokAdedi & "ADET_" & stokAdi & ".dxf"
 
             ' A failed export is tried once more; sonuc counts only the successful ones.
-            hataretturum = swModelTempDXF.ExportToDWG2(dwgAdres, Okuyucu.GetString(0), swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, SheetMetalOptions_e.ExportFlatPatternGeometry Or SheetMetalOptions_e.ExportBendLines Or SheetMetalOptions_e.IncludeSketches, Nothing)
+            dxfYazildi = swModelTempDXF.ExportToDWG2(dwgAdres, Okuyucu.GetString(0), swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, SheetMetalOptions_e.ExportFlatPatternGeometry Or SheetMetalOptions_e.ExportBendLines Or SheetMetalOptions_e.IncludeSketches, Nothing)
             ' Hata olduğunda tekrar dene.
-            If hataretturum = False Then
+            If dxfYazildi = False Then
                 If swModelTempDXF.ExportToDWG2(dwgAdres, Okuyucu.GetString(0), swExportToDWG_e.swExportToDWG_ExportSheetMetal, True, myCopyMatrix, False, False, SheetMetalOptions_e.ExportFlatPatternGeometry Or SheetMetalOptions_e.ExportBendLines Or SheetMetalOptions_e.IncludeSketches, Nothing) = True Then
                     sonuc = sonuc + 1
                 Else

@@ -12,10 +12,9 @@ Imports SolidWorks.Interop.swconst
 Public Class FormGuncelle
     Public AramaKriter As String
     ''' <summary>
-    ''' Grid row index of the last right-click, used by the row delete menu. It is not a database
-    ''' sequence number.
+    ''' Grid row index of the last right-click, used by the row delete menu.
     ''' </summary>
-    Private operasyonSiraNo As Integer = 0
+    Private seciliSatirNo As Integer = 0
     ''' <summary>
     ''' True keeps the form open after Kaydet. Only VeriTabanaYaz sets it to True.
     ''' </summary>
@@ -1451,7 +1450,7 @@ Public Class FormGuncelle
         ' A column header has row index -1 and no row to choose.
         If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 Then
             DataGridOperasyon.Rows(e.RowIndex).Selected = True
-            operasyonSiraNo = e.RowIndex    'seçilen satır no'nun tutuluyor. Sağ tıklanan yer farklı olabilir.
+            seciliSatirNo = e.RowIndex    'seçilen satır no'nun tutuluyor. Sağ tıklanan yer farklı olabilir.
             sender.CurrentCell = sender.Rows(e.RowIndex).Cells(1)
             ContextMenuStrip1.Show(sender, e.Location)
             ContextMenuStrip4.Show(Cursor.Position)
@@ -1460,7 +1459,7 @@ Public Class FormGuncelle
 
     Private Sub SaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SatırıSilToolStripMenuItem.Click
         ' The new-row placeholder cannot be removed, so it is skipped.
-        If DataGridOperasyon.Rows(operasyonSiraNo).IsNewRow = False Then DataGridOperasyon.Rows.RemoveAt(operasyonSiraNo)
+        If DataGridOperasyon.Rows(seciliSatirNo).IsNewRow = False Then DataGridOperasyon.Rows.RemoveAt(seciliSatirNo)
     End Sub
 
     Private Sub ButtonHammaddeBilgiSil_Click(sender As Object, e As EventArgs) Handles ButtonHammaddeBilgiSil.Click

@@ -331,17 +331,17 @@ Module PgConnect
             Exit Function
         End If
 
-        Dim cmdMaliyet As OdbcCommand, dtKayit As OdbcDataReader
+        Dim cmdStok As OdbcCommand, dtKayit As OdbcDataReader
         Dim strSQL As String, donecek(3) As String
 
         ' COALESCE turns NULL paths and types into '-' so GetString does not meet DBNull.
         strSQL = "SELECT COALESCE(dosya_yol,'-'), COALESCE(stok_tip,'-'), stok_kod FROM stok_kart WHERE stok_kod=?;"
 
-        cmdMaliyet = New OdbcCommand(strSQL, vtBaglanti)
+        cmdStok = New OdbcCommand(strSQL, vtBaglanti)
         ' ODBC binds '?' markers by position; the parameter name is ignored.
-        cmdMaliyet.Parameters.AddWithValue("stok_kod", gelenStokKod)
+        cmdStok.Parameters.AddWithValue("stok_kod", gelenStokKod)
         Try
-            dtKayit = cmdMaliyet.ExecuteReader
+            dtKayit = cmdStok.ExecuteReader
 
             While dtKayit.Read
                 donecek(0) = dtKayit.GetString(0)
@@ -358,7 +358,7 @@ Module PgConnect
 
         ' Nothing when ExecuteReader itself failed.
         If dtKayit IsNot Nothing Then dtKayit.Close()
-        cmdMaliyet.Dispose()
+        cmdStok.Dispose()
 
         Return donecek
 
@@ -813,16 +813,16 @@ Module PgConnect
             Return "Stok Adına ulaşılamadı!"
         End If
 
-        Dim cmdMaliyet As OdbcCommand, dtKayit As OdbcDataReader
+        Dim cmdStok As OdbcCommand, dtKayit As OdbcDataReader
         Dim strSQL As String
         Dim stokAdi As String = "Stok Adına ulaşılamadı!"
 
         strSQL = "SELECT stok_ad FROM stok_kart WHERE stok_kod=?;"
 
-        cmdMaliyet = New OdbcCommand(strSQL, vtBaglanti)
-        cmdMaliyet.Parameters.AddWithValue("stok_kod", gelenStokKod)
+        cmdStok = New OdbcCommand(strSQL, vtBaglanti)
+        cmdStok.Parameters.AddWithValue("stok_kod", gelenStokKod)
         Try
-            dtKayit = cmdMaliyet.ExecuteReader
+            dtKayit = cmdStok.ExecuteReader
 
             While dtKayit.Read
                 ' A NULL stok_ad makes GetString throw and lands in the catch, so the placeholder
@@ -836,7 +836,7 @@ Module PgConnect
         ' Closed after a failed read too, so the shared connection is free for the next command.
         If dtKayit IsNot Nothing Then dtKayit.Close()
 
-        cmdMaliyet.Dispose()
+        cmdStok.Dispose()
         Return stokAdi
 
     End Function
