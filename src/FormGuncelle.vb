@@ -1150,7 +1150,7 @@ Public Class FormGuncelle
     ''' Decimal conversion uses the current culture, so dots written by Str are turned into commas
     ''' first. En 1000 with EnFark 5 gives 1005.
     ''' </summary>
-    Private Sub TestToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EniAlToolStripMenuItem.Click
+    Private Sub EniAlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EniAlToolStripMenuItem.Click
         TBHammaddeMiktar.Text = Convert.ToDecimal(TBEn.Text.Replace(".", ",")) + Convert.ToDecimal(TBEnFark.Text.Replace(".", ","))
     End Sub
 
@@ -1434,7 +1434,7 @@ Public Class FormGuncelle
         End If
     End Sub
     ''' <summary>
-    ''' Empty handler: column 4 gets this one, so no key is blocked there.
+    ''' Empty handler: column 5 gets this one, so no key is blocked there.
     ''' </summary>
     Private Sub TextBox_girisSerbet(ByVal sender As Object, ByVal e As KeyPressEventArgs)
     End Sub
@@ -1457,7 +1457,7 @@ Public Class FormGuncelle
         End If
     End Sub
 
-    Private Sub SaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SatırıSilToolStripMenuItem.Click
+    Private Sub SatırıSilToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SatırıSilToolStripMenuItem.Click
         ' The new-row placeholder cannot be removed, so it is skipped.
         If DataGridOperasyon.Rows(seciliSatirNo).IsNewRow = False Then DataGridOperasyon.Rows.RemoveAt(seciliSatirNo)
     End Sub
