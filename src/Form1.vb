@@ -715,14 +715,13 @@ Public Class Form1
 
     Private Sub ÖnizlemeOluşturToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ÖnizlemeOluşturToolStripMenuItem.Click
 
-        ' Writes to a fixed folder, not to the jpgYolu setting, which this local name hides. The
-        ' .jpg extension makes SaveAs write an image. swModelTakas must have been set by Button1
-        ' first.
-        Dim jpgYolu As String = "C:\velraliaERP\jpg\" & FormGuncelle.BaseFilename(swModelTakas.GetPathName) & ".jpg"
+        ' Writes to a fixed folder, not to the jpgYolu setting. The .jpg extension makes SaveAs
+        ' write an image. swModelTakas must have been set by Button1 first.
+        Dim jpgDosyaYolu As String = "C:\velraliaERP\jpg\" & FormGuncelle.BaseFilename(swModelTakas.GetPathName) & ".jpg"
         swModelTakas.Visible = True
         swModelTakas.ViewZoomtofit2()
         Dim Hata, Uyarı As Long
-        swModelTakas.Extension.SaveAs(jpgYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, Hata, Uyarı)
+        swModelTakas.Extension.SaveAs(jpgDosyaYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, Hata, Uyarı)
 
         swModelTakas.Visible = False
 
@@ -788,8 +787,6 @@ Public Class Form1
         Dim Komut = New Odbc.OdbcCommand(sqlKomut, vtBaglanti)
 
         Dim dosyaYol As String
-        ' Taken before the loop because the local jpgYolu declared inside the loop hides the
-        ' field.
         Dim oncekiYolPrefix As String = jpgYolu & "\"
 
         Dim sonucYazilan As Int64 = 0
@@ -817,12 +814,12 @@ Public Class Form1
 
                     swApp.ActivateDoc2(dosyaYol, (Errors <> 0), Warnings)
 
-                    Dim jpgYolu As String = ""
+                    Dim jpgDosyaYolu As String = ""
                     Try
-                        jpgYolu = oncekiYolPrefix & FormGuncelle.BaseFilename(swModel.GetPathName) & ".jpg"
+                        jpgDosyaYolu = oncekiYolPrefix & FormGuncelle.BaseFilename(swModel.GetPathName) & ".jpg"
                     Catch
 
-                        MsgBox("Garip bir hata!! " & jpgYolu)
+                        MsgBox("Garip bir hata!! " & jpgDosyaYolu)
 
                     End Try
 
@@ -830,7 +827,7 @@ Public Class Form1
                     swModel.Visible = True
                     swModel.ViewZoomtofit2()
 
-                    swModel.Extension.SaveAs(jpgYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, kayitHata, kayitUyari)
+                    swModel.Extension.SaveAs(jpgDosyaYolu, swSaveAsVersion_e.swSaveAsCurrentVersion, 0, Nothing, kayitHata, kayitUyari)
 
                     ' CloseDoc is given the full path, as everywhere in this class.
                     swApp.CloseDoc(dosyaYol)

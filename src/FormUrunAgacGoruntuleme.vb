@@ -14,8 +14,7 @@ Public Class FormUrunAgacGoruntuleme
     Dim rootNode, childNode As TreeNode
     Dim levelNode As Integer
     ''' <summary>
-    ''' Set just before the operations dialog opens. The export handlers declare a local stokKod
-    ''' that shadows this field, so exporting never changes it.
+    ''' Set just before the operations dialog opens.
     ''' </summary>
     Public stokKod As String
 
@@ -361,18 +360,18 @@ Public Class FormUrunAgacGoruntuleme
         SqlCmd.CommandText = "DELETE FROM yazilan_recete_listesi;"
         SqlCmd.ExecuteNonQuery()
 
-        Dim stokKod As String = DataGridView1.SelectedRows(0).Cells.Item("stok_kod").Value
-        Dim cikisYolu As String = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & stokKod & ".csv"
+        Dim seciliStokKod As String = DataGridView1.SelectedRows(0).Cells.Item("stok_kod").Value
+        Dim cikisYolu As String = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & seciliStokKod & ".csv"
         ' The root is recorded first, so a component that points back to it is not expanded again.
         SqlCmd.CommandText = "INSERT INTO yazilan_recete_listesi(recete_kod)
                                         VALUES(?) ON CONFLICT(recete_kod) DO NOTHING;"
-        SqlCmd.Parameters.AddWithValue("@recete_kod", stokKod)
+        SqlCmd.Parameters.AddWithValue("@recete_kod", seciliStokKod)
         SqlCmd.ExecuteNonQuery()
         metin = "SELECT stok_kod, recete_birim, recete_miktar 
                                         FROM recete_detay
                                         WHERE recete_kod = ?;"
         Dim readSqlCmd As New OdbcCommand(metin, vtBaglanti)
-        readSqlCmd.Parameters.AddWithValue("@recete_kod", stokKod)
+        readSqlCmd.Parameters.AddWithValue("@recete_kod", seciliStokKod)
         Dim gelenStokKod As String
         Dim metinYaz As String
         Dim DrMyreader As OdbcDataReader
@@ -383,7 +382,7 @@ Public Class FormUrunAgacGoruntuleme
                     gelenStokKod = DrMyreader.GetString(0)
                     ' Each line has the form parent;component;unit;quantity, e.g.
                     ' "P100;V20;ADET;4".
-                    metinYaz = stokKod & ";" & gelenStokKod & ";" & DrMyreader.GetString(1) & ";" & DrMyreader.GetFloat(2)
+                    metinYaz = seciliStokKod & ";" & gelenStokKod & ";" & DrMyreader.GetString(1) & ";" & DrMyreader.GetFloat(2)
                     csvYaz(sw, gelenStokKod, metinYaz)
                 End While
             End If
@@ -476,8 +475,8 @@ Public Class FormUrunAgacGoruntuleme
             Exit Sub
         End If
 
-        Dim stokKod As String = DataGridView1.SelectedRows(0).Cells.Item("stok_kod").Value
-        Dim cikisYolu As String = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & stokKod & ".csv"
+        Dim seciliStokKod As String = DataGridView1.SelectedRows(0).Cells.Item("stok_kod").Value
+        Dim cikisYolu As String = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & seciliStokKod & ".csv"
 
         Dim metin As String
         ' This export keeps its scratch list in the main database through vtBaglanti, not in the
@@ -487,7 +486,7 @@ Public Class FormUrunAgacGoruntuleme
         SqlCmd.ExecuteNonQuery()
         SqlCmd.CommandText = "INSERT INTO yazilan_recete_listesi(recete_kod)
                                         VALUES(?) ON CONFLICT(recete_kod) DO NOTHING;"
-        SqlCmd.Parameters.AddWithValue("@recete_kod", stokKod)
+        SqlCmd.Parameters.AddWithValue("@recete_kod", seciliStokKod)
         SqlCmd.ExecuteNonQuery()
         SqlCmd.CommandText = "SELECT stok_kod, recete_birim, recete_miktar 
                                         FROM recete_detay
