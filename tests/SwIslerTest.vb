@@ -84,20 +84,20 @@ Public Class SwIslerTest
 
     <Fact>
     Public Sub Tum_alt_dosyalarin_resimleri_pdf_olur()
-        Dim w = Montaj("pdf11")
+        Dim w = Montaj("altpdf")
         ' A drawing older than its model needs saving.
-        File.SetLastWriteTimeUtc("/tmp/dradaria-t2-pdf11/T2K.SLDDRW", DateTime.UtcNow.AddHours(-1))
+        File.SetLastWriteTimeUtc("/tmp/dradaria-t2-altpdf/T2K.SLDDRW", DateTime.UtcNow.AddHours(-1))
         Dim pdf = Temiz(True)
         SwIle(w & "T2A.SLDASM", Sub() Ana.TümAltDosyalarıPDFYapToolStripMenuItem.PerformClick(), Dugme(DialogResult.Yes))
 
         Assert.Equal({"T2K.pdf", "T2S.pdf"}, Dosyalar(pdf, "*T2*"))
         Assert.Contains("Pdf Yapılan Dosya Sayısı:  2" & vbCr & "Çizim Dosyası Olmayanların Sayısı:  2" & vbCr & "Güncellenen Çizim Sayısı:  1", Mesajlar.Last())
-        Assert.True(File.GetLastWriteTimeUtc("/tmp/dradaria-t2-pdf11/T2K.SLDDRW") > DateTime.UtcNow.AddMinutes(-5))
+        Assert.True(File.GetLastWriteTimeUtc("/tmp/dradaria-t2-altpdf/T2K.SLDDRW") > DateTime.UtcNow.AddMinutes(-5))
     End Sub
 
     <Fact>
     Public Sub Montaj_tek_pdf_olur_bom_sirasiyla()
-        Dim w = Montaj("pdf12")
+        Dim w = Montaj("montajpdf")
         Dim pdf = Temiz(True)
         SwIle(w & "T2A.SLDASM", Sub() Ana.MontajıPDFYapToolStripMenuItem.PerformClick(), Dugme(DialogResult.Yes))
 
@@ -110,7 +110,7 @@ Public Class SwIslerTest
 
     <Fact>
     Public Sub Klasordeki_sac_parcalardan_dxf_alinir()
-        Dim w = Montaj("dxf14")
+        Dim w = Montaj("klasordxf")
         Dim dxf = Temiz(False)
         SwIle(Nothing, Sub() Ana.KalsörİçindenDWGDXFAlmaToolStripMenuItem.PerformClick(), DosyaSec(w.TrimEnd("\"c)))
 
@@ -121,9 +121,9 @@ Public Class SwIslerTest
 
     <Fact>
     Public Sub Montajdaki_sac_parcalardan_adetli_dxf_alinir()
-        Dim w = Montaj("dxf15")
+        Dim w = Montaj("montajdxf")
         ' A suppressed instance has no body: it is not counted with the part read before it.
-        File.AppendAllText("/tmp/dradaria-t2-dxf15/T2A.SLDASM", w & "T2L.SLDPRT|suppressed" & vbLf)
+        File.AppendAllText("/tmp/dradaria-t2-montajdxf/T2A.SLDASM", w & "T2L.SLDPRT|suppressed" & vbLf)
         Dim dxf = Temiz(False)
         SwIle(w & "T2A.SLDASM", Sub() Ana.MontajdanDWGDXFAlmaToolStripMenuItem.PerformClick(), Dugme(DialogResult.Yes))
 
